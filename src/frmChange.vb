@@ -1,0 +1,39 @@
+Public Class frmChange
+    ''' <summary>
+    ''' This alternates between 0.5 and 1. Both are exact doubles, so the equality checks hold.
+    ''' </summary>
+    Public int_Counter As Double
+    Private Sub frmChange_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Label1.Text = "Change (" & g_str_currency & ")"
+        'makes label blink
+        int_Counter = 0.5
+        Timer1.Enabled = True
+    End Sub
+
+    ''' <summary>
+    ''' With a 1000 ms interval, the colours swap every second.
+    ''' </summary>
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        If int_Counter = 0.5 Then
+            txtChange.ForeColor = Color.DarkBlue
+            txtChange.BackColor = Color.White
+            int_Counter += 0.5
+            Timer1.Enabled = True
+        Else
+            If int_Counter = 1 Then
+                txtChange.ForeColor = Color.White
+                txtChange.BackColor = Color.DarkBlue
+                int_Counter -= 0.5
+                Timer1.Enabled = True
+            End If
+        End If
+    End Sub
+    Public Sub displayChange(ByVal strAmount As String)
+        'displays change in text box with a label blink effect.
+        txtChange.Text = Format((CDbl(strAmount)), "#0.00")
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Me.Close()
+    End Sub
+End Class

@@ -1,0 +1,107 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> Partial Class frmContractTimeCostMain
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    Friend WithEvents btnCancel As System.Windows.Forms.Button
+    Friend WithEvents btndelete As System.Windows.Forms.Button
+    Friend WithEvents btnEdit As System.Windows.Forms.Button
+    Friend WithEvents DataGrid1 As System.Windows.Forms.DataGrid
+    Friend WithEvents btnAddnew As System.Windows.Forms.Button
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmContractTimeCostMain))
+        Me.btnCancel = New System.Windows.Forms.Button
+        Me.btndelete = New System.Windows.Forms.Button
+        Me.btnEdit = New System.Windows.Forms.Button
+        Me.DataGrid1 = New System.Windows.Forms.DataGrid
+        Me.btnAddnew = New System.Windows.Forms.Button
+        CType(Me.DataGrid1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'btnCancel
+        '
+        Me.btnCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.btnCancel.Location = New System.Drawing.Point(280, 280)
+        Me.btnCancel.Name = "btnCancel"
+        Me.btnCancel.Size = New System.Drawing.Size(80, 40)
+        Me.btnCancel.TabIndex = 9
+        Me.btnCancel.Text = "&Cancel"
+        '
+        'btndelete
+        '
+        Me.btndelete.Location = New System.Drawing.Point(192, 280)
+        Me.btndelete.Name = "btndelete"
+        Me.btndelete.Size = New System.Drawing.Size(80, 40)
+        Me.btndelete.TabIndex = 8
+        Me.btndelete.Text = "&Delete"
+        '
+        'btnEdit
+        '
+        Me.btnEdit.Location = New System.Drawing.Point(104, 280)
+        Me.btnEdit.Name = "btnEdit"
+        Me.btnEdit.Size = New System.Drawing.Size(80, 40)
+        Me.btnEdit.TabIndex = 7
+        Me.btnEdit.Text = "&Edit"
+        '
+        'DataGrid1
+        '
+        Me.DataGrid1.AllowDrop = True
+        Me.DataGrid1.BackgroundColor = System.Drawing.Color.Gainsboro
+        Me.DataGrid1.DataMember = ""
+        Me.DataGrid1.HeaderForeColor = System.Drawing.SystemColors.ControlText
+        Me.DataGrid1.ImeMode = System.Windows.Forms.ImeMode.[On]
+        Me.DataGrid1.Location = New System.Drawing.Point(16, 16)
+        Me.DataGrid1.Name = "DataGrid1"
+        Me.DataGrid1.PreferredColumnWidth = 100
+        Me.DataGrid1.ReadOnly = True
+        Me.DataGrid1.Size = New System.Drawing.Size(435, 248)
+        Me.DataGrid1.TabIndex = 6
+        '
+        'btnAddnew
+        '
+        Me.btnAddnew.Location = New System.Drawing.Point(16, 280)
+        Me.btnAddnew.Name = "btnAddnew"
+        Me.btnAddnew.Size = New System.Drawing.Size(80, 40)
+        Me.btnAddnew.TabIndex = 5
+        Me.btnAddnew.Text = "&Add new"
+        '
+        'frmContractTimeCostMain
+        '
+        Me.AcceptButton = Me.btnAddnew
+        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+        Me.CancelButton = Me.btnCancel
+        Me.ClientSize = New System.Drawing.Size(472, 336)
+        Me.Controls.Add(Me.btnCancel)
+        Me.Controls.Add(Me.btndelete)
+        Me.Controls.Add(Me.btnEdit)
+        Me.Controls.Add(Me.DataGrid1)
+        Me.Controls.Add(Me.btnAddnew)
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.MaximizeBox = False
+        Me.MaximumSize = New System.Drawing.Size(480, 370)
+        Me.MinimizeBox = False
+        Me.MinimumSize = New System.Drawing.Size(480, 370)
+        Me.Name = "frmContractTimeCostMain"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.Text = "Contract time, bandwidth and cost"
+        CType(Me.DataGrid1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+
+End Class
