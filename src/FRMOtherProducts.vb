@@ -282,7 +282,7 @@ Public Class FrmOtherProducts
         If int_DGrowcount >= 0 Then
             With DataGrid1
                 .DataSource = myDataset.Tables(0)
-                .Expand(-1)
+                Try : .Expand(-1) : Catch : End Try
             End With
         End If
         displaysum()

@@ -305,7 +305,7 @@ Public Class Form1
         Dim strPCname As String = obj_db.GetPCKnowingArrayPos(str_Mypos)
         ' Element 3 of the result is "-1" when the PC has no debtor record. The array needs at
         ' least four elements.
-        Dim strarrInfo() = obj_db.getlatestDebtorNameID(strPCname) 'the latest record
+        Dim strarrInfo = obj_db.getlatestDebtorNameID(strPCname) 'the latest record
 
         If RdoNewtime.Checked = True Then
             Dim frm As New frmNewSessionPost

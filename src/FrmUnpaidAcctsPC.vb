@@ -117,7 +117,7 @@ Public Class FrmUnpaidAcctsPC
         If int_DGrowcount >= 0 Then
             With DataGrid1
                 .DataSource = ds.Tables(0)
-                .Expand(-1)
+                Try : .Expand(-1) : Catch : End Try
             End With
         End If
 
@@ -134,7 +134,7 @@ Public Class FrmUnpaidAcctsPC
 
                 If int_DGrowcount > 0 Then
                     form1 = New frmSellDebtor
-                    form1.myCaller() = Me
+                    form1.myCaller = Me
                     form1.setMode("1pc")
                     form1.setPSWD(DataGrid1.Item(DataGrid1.CurrentCell.RowNumber, 0)) 'pswd textbox
                     form1.setTempDebtorsID(DataGrid1.Item(DataGrid1.CurrentCell.RowNumber, 6))
@@ -157,7 +157,7 @@ Public Class FrmUnpaidAcctsPC
     Private Sub DataGrid1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGrid1.DoubleClick
         If int_DGrowcount > 0 Then
             Dim form1 As New frmSellDebtor
-            form1.myCaller() = Me
+            form1.myCaller = Me
             form1.setMode("1pc")
             form1.setPSWD(DataGrid1.Item(DataGrid1.CurrentCell.RowNumber, 0)) 'pswd textbox
             form1.setTempDebtorsID(DataGrid1.Item(DataGrid1.CurrentCell.RowNumber, 6))

@@ -115,7 +115,7 @@ Public Class frmAllunpaidaccts
             With DataGrid1
                 .DataSource = ds.Tables(0)
                 ' -1 expands every row.
-                .Expand(-1)
+                Try : .Expand(-1) : Catch : End Try
             End With
         End If
 

@@ -90,12 +90,12 @@ Public Class frmContractTimeCostMain
         If oDs.Tables(0).Rows.Count > 0 Then
             With Me.DataGrid1
                 .DataSource = oDs.Tables(0)
-                .Expand(-1)
+                Try : .Expand(-1) : Catch : End Try
             End With
         Else
             With Me.DataGrid1
                 .DataSource = oDs.Tables(0)
-                .Expand(-1)
+                Try : .Expand(-1) : Catch : End Try
             End With
         End If
 

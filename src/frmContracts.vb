@@ -217,12 +217,12 @@ Public Class frmContracts
         If myDS.Tables(0).Rows.Count > 0 Then
             With DataGrid1
                 .DataSource = myDS.Tables(0)
-                .Expand(-1)
+                Try : .Expand(-1) : Catch : End Try
             End With
         Else
             With DataGrid1
                 .DataSource = myDS.Tables(0)
-                .Expand(-1)
+                Try : .Expand(-1) : Catch : End Try
             End With
         End If
     End Sub

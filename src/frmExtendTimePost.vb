@@ -104,7 +104,7 @@ Public Class frmExtendTimePost
             With DataGrid1
                 .DataSource = ds.Tables(0)
                 ' Passing -1 expands every row.
-                .Expand(-1)
+                Try : .Expand(-1) : Catch : End Try
             End With
         End If
 

@@ -103,7 +103,7 @@ Public Class frmFraudCheck
             With DataGrid1
                 .DataSource = ds.Tables(0)
                 ' Expand(-1) expands every row.
-                .Expand(-1)
+                Try : .Expand(-1) : Catch : End Try
             End With
         End If
     End Sub

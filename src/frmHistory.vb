@@ -138,7 +138,7 @@ Public Class frmHistory
 
 
                 ' Expands every row.
-                .Expand(-1)
+                Try : .Expand(-1) : Catch : End Try
             End With
         End If
 
@@ -238,7 +238,7 @@ Public Class frmHistory
                 .DataSource = mDs.Tables(0)
 
 
-                .Expand(-1)
+                Try : .Expand(-1) : Catch : End Try
             End With
         End If
 

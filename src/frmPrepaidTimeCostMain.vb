@@ -100,12 +100,12 @@ Public Class frmPrepaidTimeCostMain
         If dsTimeCost.Tables(0).Rows.Count > 0 Then
             With DataGrid1
                 .DataSource = dsTimeCost.Tables(0)
-                .Expand(-1)
+                Try : .Expand(-1) : Catch : End Try
             End With
         Else
             With DataGrid1
                 .DataSource = dsTimeCost.Tables(0)
-                .Expand(-1)
+                Try : .Expand(-1) : Catch : End Try
             End With
         End If
 

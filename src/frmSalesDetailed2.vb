@@ -173,7 +173,7 @@ Public Class frmSalesDetailed2
             With DataGrid1
                 .DataSource = myDataSet.Tables(0)
                 ' -1 expands every row.
-                .Expand(-1)
+                Try : .Expand(-1) : Catch : End Try
             End With
         End If
     End Sub

@@ -91,7 +91,7 @@ Public Class frmSalesSummary
             With Me.DataGrid1
                 .DataSource = XdsShifts.Tables(0)
                 ' -1 expands every row.
-                .Expand(-1)
+                Try : .Expand(-1) : Catch : End Try
             End With
         End If
 

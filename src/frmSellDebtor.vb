@@ -171,7 +171,7 @@ Public Class frmSellDebtor
         If int_DGrowcount >= 0 Then
             With DataGrid1
                 .DataSource = dsPricelist.Tables(0)
-                .Expand(-1)
+                Try : .Expand(-1) : Catch : End Try
             End With
         End If
 

@@ -87,7 +87,7 @@ Public Class frmShiftHistory
 
                 .DataSource = dssales.Tables(0)
                 ' Minus one expands every row.
-                .Expand(-1)
+                Try : .Expand(-1) : Catch : End Try
             End With
         End If
     End Sub

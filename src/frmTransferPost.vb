@@ -128,7 +128,7 @@ Public Class frmtransferPost
         If int_DGrowcount >= 0 Then
             With DataGrid1
                 .DataSource = ds.Tables(0)
-                .Expand(-1)
+                Try : .Expand(-1) : Catch : End Try
             End With
         End If
     End Sub

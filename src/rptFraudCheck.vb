@@ -1,0 +1,5 @@
+' The program's fraud check report (frmFraudCheck); its .rpt layout is not in the repo, so it is the plain
+' ReportDocument of the Crystal stand-in, shown by CrystalReportViewer as a grid.
+Public Class rptFraudCheck
+    Inherits CrystalDecisions.CrystalReports.Engine.ReportDocument
+End Class

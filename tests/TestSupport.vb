@@ -1,0 +1,80 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+' Shared set-up for the tests: a fresh database beside the test exe, and message boxes answered
+' and recorded instead of waiting for a click.
+Public Module TestSupport
+    Public ReadOnly Messages As New List(Of String)
+    ' The answer given to a Yes/No message box.
+    Public Answer As DialogResult = DialogResult.Yes
+    Private Watcher As Threading.Timer
+
+    ' Deletes database.mdb so that the next connection creates it again from database.sql.
+    Public Sub FreshDatabase()
+        File.Delete(Path.Combine(Application.StartupPath, "database.mdb"))
+        SyncLock Messages
+            Messages.Clear()
+        End SyncLock
+        Answer = DialogResult.Yes
+        If Watcher Is Nothing Then Watcher = New Threading.Timer(AddressOf Answering, Nothing, 50, 50)
+    End Sub
+
+    ' Rows of a query on the program's database, read through the same connection string.
+    Public Function Rows(ByVal sql As String) As DataRowCollection
+        Dim t As New DataTable
+        Dim conn = New clsMDBConn().MyOleDbConnection1
+        conn.Open()
+        Try
+            Dim cmd = conn.CreateCommand()
+            cmd.CommandText = sql
+            Dim r = cmd.ExecuteReader()
+            For i = 0 To r.FieldCount - 1
+                t.Columns.Add(r.GetName(i), GetType(Object))
+            Next
+            While r.Read()
+                Dim values(r.FieldCount - 1) As Object
+                r.GetValues(values)
+                t.Rows.Add(values)
+            End While
+        Finally
+            conn.Close()
+        End Try
+        Return t.Rows
+    End Function
+
+    ' Shows the form (as a user sees it) and clicks the button.
+    Public Sub Click(ByVal f As Form, ByVal b As Button)
+        If Not f.Visible Then f.Show()
+        b.PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    ' Mono shows MsgBox as a form of type MessageBoxForm; its text is kept in the field msgbox_text.
+    Private Sub Answering(ByVal state As Object)
+        Dim boxes As New List(Of Form)
+        Try
+            For Each f As Form In Application.OpenForms
+                If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible Then boxes.Add(f)
+            Next
+        Catch ex As InvalidOperationException
+            Return
+        End Try
+        For Each f In boxes
+            f.BeginInvoke(New MethodInvoker(Sub() Close(f)))
+        Next
+    End Sub
+
+    Private Sub Close(ByVal f As Form)
+        If Not f.Visible Then Return
+        Dim fld = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+        SyncLock Messages
+            Messages.Add(CStr(fld.GetValue(f)))
+        End SyncLock
+        Dim answers = f.Controls.OfType(Of Button)().Select(Function(b) b.DialogResult).ToList()
+        f.DialogResult = If(answers.Contains(Answer), Answer, If(answers.Count > 0, answers(0), DialogResult.OK))
+        f.Close()
+    End Sub
+End Module
