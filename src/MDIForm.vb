@@ -42,9 +42,11 @@ Public Class MDIForm
         End If
         setFormCaption()
         frm1.mycaller = Me
-        frm1.MdiParent = Me
-        frm1.Show()
+        ' Form1 joins the window only while a shift is open: Mono keeps the menu bar of a maximized
+        ' MDI child as it was when the child joined, so the menus must be set first.
         If intShiftStatus = 0 Then
+            frm1.MdiParent = Me
+            frm1.Show()
             frm1.Visible = True
             If UCase(g_str_employee) = UCase("Admin") Then
                 frm1.RdoSetup.Visible = True
@@ -1110,6 +1112,7 @@ Public Class MDIForm
                 MenuItem18.Visible = True
                 MenuItem8.Visible = True
                 int_ShiftID = lclclsMDBConn.getHighestShiftNo()
+                frm1.MdiParent = Me
                 frm1.Show()
                 setFormCaption()
             Else
