@@ -36,6 +36,21 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub LicenceRefusesAWrongPinAndTrialGoesOnUnlicensed()
+        FreshDatabase()
+        Dim f As New frmLicence
+        Click(f, f.btnActivate)
+        Assert.Contains("Pin required!", Messages)
+        f.txtPin.Text = "1234-5678"
+        Click(f, f.btnActivate)
+        Assert.Contains("Invalid pin!", Messages)
+        Assert.False(bl_licenced)
+        Assert.Equal("", New clsMDBConn().getLicencepinFromdatabase())
+        Click(f, f.btnTrial)
+        Assert.True(f.IsDisposed)
+    End Sub
+
+    <Fact>
     Public Sub LoginRefusesAWrongPasswordAndLetsAdminIn()
         FreshDatabase()
         Dim f As New frmLogin
