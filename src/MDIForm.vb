@@ -41,6 +41,7 @@ Public Class MDIForm
             MenuItem3.Visible = False
         End If
         setFormCaption()
+        MenuItem6.Visible = False
         frm1.mycaller = Me
         ' Form1 joins the window only while a shift is open: Mono keeps the menu bar of a maximized
         ' MDI child as it was when the child joined, so the menus must be set first.
@@ -56,7 +57,6 @@ Public Class MDIForm
         Else
             frm1.Visible = False
         End If
-        MenuItem6.Visible = False
     End Sub
 
 

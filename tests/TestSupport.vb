@@ -73,7 +73,10 @@ Public Module TestSupport
         SyncLock Messages
             Messages.Add(CStr(fld.GetValue(f)))
         End SyncLock
-        Dim answers = f.Controls.OfType(Of Button)().Select(Function(b) b.DialogResult).ToList()
+        ' Mono's Yes button has no DialogResult of its own (its click handler sets the form's), so the
+        ' answers offered are read from the buttons' texts.
+        Dim answers = CType(f.GetType().GetField("buttons", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), Button()).
+            Where(Function(b) b IsNot Nothing).Select(Function(b) CType([Enum].Parse(GetType(DialogResult), b.Text.Replace("&", "")), DialogResult)).ToList()
         f.DialogResult = If(answers.Contains(Answer), Answer, If(answers.Count > 0, answers(0), DialogResult.OK))
         f.Close()
     End Sub
