@@ -56,11 +56,15 @@ Public Class frmPrintMonitorSettings
 
         lblP1Cost.Text = "Printer 1 cost per page (" & g_str_currency & "):"
         lblP2Cost.Text = "Printer 2 cost per page (" & g_str_currency & "):"
-        ' The popup flag is not part of the stored settings read back, so it shows the value in use.
-        chkShowPopup.Checked = (g_intPrintingShowPopup = 1)
-
         ' fill Settings: PrinterName1, P1costPerPage, PrinterName2, P2costPerPage, NoOfPrinters
         Dim clsMDBConn As New clsMDBConn
+        ' Neither getDSPrintControlSettings nor getPrintControlSettings reads ShowPopUp (slot 5 stays
+        ' Nothing, so g_intPrintingShowPopup is always 0), so the saved flag is read here.
+        Dim daPopup As New OleDb.OleDbDataAdapter("Select ShowPopUp from tblPrintControlSettings where ID = 1", clsMDBConn.MyOleDbConnection1)
+        Dim tblPopup As New DataTable
+        daPopup.Fill(tblPopup)
+        chkShowPopup.Checked = (tblPopup.Rows.Count > 0 AndAlso Convert.ToString(tblPopup.Rows(0).Item(0)) = "1")
+
         Dim ds As DataSet = clsMDBConn.getDSPrintControlSettings()
         If ds Is Nothing OrElse ds.Tables.Count = 0 OrElse ds.Tables(0).Rows.Count = 0 Then
             Exit Sub
