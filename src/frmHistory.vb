@@ -10,6 +10,13 @@ Public Class frmHistory
     ''' </summary>
     Public myCaller As frmContractsNew
 
+    ' The designer file has no constructor, so without this one the grid and Close button were
+    ' never created.
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+    End Sub
+
     Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click
         Me.Close()
     End Sub

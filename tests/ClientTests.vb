@@ -3,36 +3,26 @@ Imports System.Net.Sockets
 Imports System.Reflection
 Imports System.Threading
 
-' The main window with its listener on TCP 27923, created once and kept on its own thread with a message
-' loop, as the program runs it (its Timer1 accepts the connections). It is never shown and never closed:
-' closing MDIForm ends the process. Afterwards its timer and listener are stopped to free the port (the loop
-' is left running: Application.ExitThread would also end a message box's loop on another thread).
+' The main window with its listener on TCP 27923, created once, on the tests' own thread, which pumps its
+' messages while a client waits (Mono's X11 back end must not be pumped from two threads). It is never shown
+' and never closed: closing MDIForm ends the process. Afterwards its timer and listener are stopped to free
+' the port.
 Public Class ClientServer
     Implements IDisposable
-    Public ReadOnly Server As MDIForm
+    Private made As MDIForm
 
-    Public Sub New()
-        Dim made As MDIForm = Nothing
-        Dim ready As New ManualResetEvent(False)
-        Dim ui As New Thread(Sub()
-                                 made = New MDIForm
-                                 Dim h = made.Handle ' so that Invoke can run the menu handlers here
-                                 ready.Set()
-                                 Application.Run()
-                             End Sub)
-        ui.IsBackground = True
-        ui.SetApartmentState(ApartmentState.STA)
-        ui.Start()
-        ready.WaitOne()
-        Server = made
-    End Sub
+    ' Made on first use, so that its Timer1 (which accepts the connections) belongs to the tests' thread.
+    Public ReadOnly Property Server As MDIForm
+        Get
+            If made Is Nothing Then made = New MDIForm
+            Return made
+        End Get
+    End Property
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Server.Invoke(New MethodInvoker(
-            Sub()
-                Server.Timer1.Enabled = False
-                CType(GetType(MDIForm).GetField("Listener", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Server), TcpListener).Stop()
-            End Sub))
+        If made Is Nothing Then Return
+        made.Timer1.Enabled = False
+        CType(GetType(MDIForm).GetField("Listener", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(made), TcpListener).Stop()
     End Sub
 End Class
 
@@ -47,8 +37,18 @@ Public Class ClientTests
         srv = fixture.Server
     End Sub
 
-    ' Sends "<body><code>dzin" as the client program does and returns every reply until the server closes.
+    ' Sends the request from another thread while this one pumps the messages of the main window.
     Private Function Ask(ByVal body As String, ByVal code As String) As List(Of String)
+        Dim talk = Tasks.Task.Run(Function() Exchange(body, code))
+        While Not talk.IsCompleted
+            Application.DoEvents()
+            Thread.Sleep(10)
+        End While
+        Return talk.Result
+    End Function
+
+    ' Sends "<body><code>dzin" as the client program does and returns every reply until the server closes.
+    Private Function Exchange(ByVal body As String, ByVal code As String) As List(Of String)
         Dim replies As New List(Of String)
         Using client As New TcpClient()
             client.Connect("127.0.0.1", 27923)
@@ -100,12 +100,12 @@ Public Class ClientTests
         Assert.True(New clsMDBConn().SellContract(1, "2 hours", "Contract", 20, 7200, 7200, "Admin", "alice", 500, 500, True))
     End Sub
 
-    ' Runs a menu item's handler on the server's thread, as a click on the menu does.
+    ' Runs a menu item's handler, as a click on the menu does.
     Private Sub Menu(ByVal item As MenuItem)
-        srv.Invoke(New MethodInvoker(Sub() item.PerformClick()))
+        item.PerformClick()
     End Sub
 
-    ' Does what the user does in dialog T once it shows (it is modal on the server's thread).
+    ' Does what the user does in dialog T once it shows (it is modal).
     Private Sub WhenShown(Of T As Form)(ByVal act As Action(Of T))
         Dim done As Integer = 0
         Dim watch As Threading.Timer = Nothing
