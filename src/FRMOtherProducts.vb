@@ -139,6 +139,16 @@ Public Class FrmOtherProducts
         End Select
     End Sub
 
+    ' Under Mono the grid takes Delete itself (removing the row from its table, read-only or not)
+    ' and never raises KeyDown, so the grid's keys are handed to DataGrid1_KeyDown here first.
+    Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
+        If DataGrid1.ContainsFocus And (keyData = Keys.Delete Or keyData = Keys.Escape) Then
+            DataGrid1_KeyDown(DataGrid1, New KeyEventArgs(keyData))
+            Return True
+        End If
+        Return MyBase.ProcessCmdKey(msg, keyData)
+    End Function
+
     ''' <summary>
     ''' Sums the Amount column over every row, voided and reversing lines included, so a void nets
     ''' to zero. For example, 10.00 × 2 less 1.00 gives 19.00, and its reversing line gives 10.00 ×
