@@ -29,13 +29,12 @@ Public Class SalesSettingsTests
         If DialogError IsNot Nothing Then Throw DialogError
     End Sub
 
-    ' The row of the grid whose column col shows text (grids are sorted by name, not by entry).
-    Private Function GridRow(ByVal g As DataGrid, ByVal col As Integer, ByVal text As String) As Integer
-        Dim t = CType(g.DataSource, DataTable)
-        For i = 0 To t.Rows.Count - 1
-            If CStr(g.Item(i, col)).Trim() = text Then Return i
-        Next
-        Return -1
+    ' Edit and delete act on the grid's current row, which is the first after each reload; the tests work on
+    ' that row rather than set CurrentCell (under Mono that scrolls the grid and waits for an X event, which
+    ' hangs while another thread pumps X messages).
+    Private Function FirstRow(ByVal g As DataGrid) As String
+        Assert.Equal(0, g.CurrentCell.RowNumber)
+        Return CStr(g.Item(0, 0)) & "|" & CStr(g.Item(0, 1))
     End Function
 
     Private Function Values(ByVal sql As String) As String()()
@@ -65,11 +64,10 @@ Public Class SalesSettingsTests
         b.txtPrice.Text = "8"
         b.txtTax.Text = "0"
         Click(b, b.btnOK)
-        Assert.Equal(0, GridRow(f.DataGrid1, 1, "Chips"))
-        Assert.Equal(1, GridRow(f.DataGrid1, 1, "Coke"))
+        Assert.Equal("2|Chips", FirstRow(f.DataGrid1))
+        Assert.Equal("Coke", CStr(f.DataGrid1.Item(1, 1)))
 
         ' Edit fills its boxes from the current row and saves under that row's ID.
-        f.DataGrid1.CurrentCell = New DataGridCell(0, 1)
         Dim e As New frmProductsandPricesEdit With {.mycaller = f}
         e.Show()
         Assert.Equal({"Chips", "Snacks", "8", "0"}, {e.txtProductName.Text, e.txtCategory.Text, e.txtPrice.Text, e.txtTax.Text})
@@ -81,9 +79,9 @@ Public Class SalesSettingsTests
                      Values("Select ProductName, Category, Price, TaxPcnt from tblProductsforSale order by ID"))
         Assert.Equal(9.5, CDbl(f.DataGrid1.Item(0, 3)))
 
-        f.DataGrid1.CurrentCell = New DataGridCell(GridRow(f.DataGrid1, 1, "Coke"), 1)
+        Assert.Equal("2|Chips", FirstRow(f.DataGrid1))
         Click(f, f.btndelete)
-        Assert.Equal({"Chips"}, Values("Select ProductName from tblProductsforSale").Select(Function(r) r(0)))
+        Assert.Equal({"Coke"}, Values("Select ProductName from tblProductsforSale").Select(Function(r) r(0)))
         Assert.Equal(1, CType(f.DataGrid1.DataSource, DataTable).Rows.Count)
         f.Close()
     End Sub
@@ -114,8 +112,8 @@ Public Class SalesSettingsTests
             Next
             Assert.Equal("43.00", f.lbltotalAmntOwed.Text)
 
-            ' Delete on the grid voids the current line (the newest Chips) with a reversing line.
-            f.DataGrid1.CurrentCell = New DataGridCell(0, 0)
+            ' Delete on the grid voids the current line (the first: the newest Chips) with a reversing line.
+            Assert.Equal(0, f.DataGrid1.CurrentCell.RowNumber)
             f.DataGrid1.Focus()
             Application.DoEvents()
             Assert.True(f.DataGrid1.ContainsFocus)
@@ -314,15 +312,17 @@ Public Class SalesSettingsTests
             b.txtProductName.Text = "30 min 50MB"
             Click(b, b.btnOK)
 
-            f.DataGrid1.CurrentCell = New DataGridCell(GridRow(f.DataGrid1, 0, "1 hour"), 0)
+            ' Sorted by time: the 30 minutes come first.
+            Assert.Equal("30 min 50MB|00:30:00", FirstRow(f.DataGrid1))
             Dim e As New frmPrepaidContractTimeEdit With {.myCaller = f}
             e.Show()
-            Assert.Equal({"60", "10", "1 hour"}, {e.txtMinutes.Text, e.txtCost.Text, e.txtProductName.Text})
-            e.txtCost.Text = "12"
+            Assert.Equal({"30", "6", "30 min 50MB", "50.0"}, {e.txtMinutes.Text, e.txtCost.Text, e.txtProductName.Text, e.txtMB.Text})
+            Assert.True(e.chklimitMB.Checked)
+            e.txtCost.Text = "7"
             Click(e, e.btnOK)
             Assert.False(e.Visible)
-            Assert.Equal(New String()() {New String() {"1 hour", "3600", "12", "Prepaid", "False", "0"},
-                                         New String() {"30 min 50MB", "1800", "6", "Prepaid", "True", "50000000"}},
+            Assert.Equal(New String()() {New String() {"1 hour", "3600", "10", "Prepaid", "False", "0"},
+                                         New String() {"30 min 50MB", "1800", "7", "Prepaid", "True", "50000000"}},
                          Values("Select ProductName, ttime, Cost, Productcategory, limitPrepaidMB, BBytes from tblTimeandCost order by ID"))
             Assert.Equal(2, CType(f.DataGrid1.DataSource, DataTable).Rows.Count)
         Finally
@@ -358,17 +358,20 @@ Public Class SalesSettingsTests
         b.txtProductName.Text = "Weekly 2h"
         Click(b, b.btnOK)
 
-        f.DataGrid1.CurrentCell = New DataGridCell(GridRow(f.DataGrid1, 0, "Weekly 2h"), 0)
+        ' Sorted by time: the 2 hours come first.
+        Assert.Equal("Weekly 2h|02:00:00", FirstRow(f.DataGrid1))
         Dim e As New frmEditContractTimeCost With {.myCaller = f}
         e.Show()
         Assert.Equal({"120", "100.0", "15"}, {e.txtMinutes.Text, e.txtMB.Text, e.txtCost.Text})
         e.txtCost.Text = "18"
         Click(e, e.btnOK)
         Assert.False(e.Visible)
-        f.DataGrid1.CurrentCell = New DataGridCell(GridRow(f.DataGrid1, 0, "Monthly 10h"), 0)
+        Assert.Equal(New String()() {New String() {"Monthly 10h", "36000", "50", "Contract", "0"},
+                                     New String() {"Weekly 2h", "7200", "18", "Contract", "100000000"}},
+                     Values("Select ProductName, ttime, Cost, Productcategory, BBytes from tblTimeandCost order by ID"))
+        Assert.Equal("Weekly 2h|02:00:00", FirstRow(f.DataGrid1))
         Click(f, f.btndelete)
-        Assert.Equal(New String()() {New String() {"Weekly 2h", "7200", "18", "Contract", "100000000"}},
-                     Values("Select ProductName, ttime, Cost, Productcategory, BBytes from tblTimeandCost"))
+        Assert.Equal({"Monthly 10h"}, Values("Select ProductName from tblTimeandCost").Select(Function(r) r(0)))
         Assert.Equal(1, CType(f.DataGrid1.DataSource, DataTable).Rows.Count)
         f.Close()
     End Sub

@@ -2,8 +2,6 @@ Imports System.IO
 Imports System.Reflection
 Imports System.Threading
 
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-
 ' Shared set-up for the tests: a fresh database beside the test exe, and message boxes answered
 ' and recorded instead of waiting for a click.
 Public Module TestSupport
