@@ -24,33 +24,6 @@ Namespace Global.System.Data.OleDb
                 MyBase.SelectCommand = value
             End Set
         End Property
-
-        Public Shadows Property InsertCommand As OleDbCommand
-            Get
-                Return DirectCast(MyBase.InsertCommand, OleDbCommand)
-            End Get
-            Set(value As OleDbCommand)
-                MyBase.InsertCommand = value
-            End Set
-        End Property
-
-        Public Shadows Property UpdateCommand As OleDbCommand
-            Get
-                Return DirectCast(MyBase.UpdateCommand, OleDbCommand)
-            End Get
-            Set(value As OleDbCommand)
-                MyBase.UpdateCommand = value
-            End Set
-        End Property
-
-        Public Shadows Property DeleteCommand As OleDbCommand
-            Get
-                Return DirectCast(MyBase.DeleteCommand, OleDbCommand)
-            End Get
-            Set(value As OleDbCommand)
-                MyBase.DeleteCommand = value
-            End Set
-        End Property
     End Class
 
 End Namespace
