@@ -39,7 +39,7 @@ Partial Public Class clsMDBConn
                                       "VALUES (?,?,?,?,?,?,?)"
             Dim strSQL3 As String = "Insert into tblContractPayments " & _
                                                     "(ContractID,SecondsBought,SecondsBalance,Amount,ShiftID,employee,MBbought,MBbalance) " & _
-                                                    "VALUES (" & int_ContractID & "," & int_SecondsBought & "," & int_SecondsBalance & "," & dbl_Cost & "," & int_ShiftID & ",?," & int_MBBought & "," & int_MBBalance & "" & ")"
+                                                    "VALUES (" & int_ContractID & "," & int_SecondsBought & "," & int_SecondsBalance & "," & Str(dbl_Cost) & "," & int_ShiftID & ",?," & int_MBBought & "," & int_MBBalance & "" & ")"
 
             Dim str_contractModificationsAction As String = "Username: " & strUsername & "; Bandwidth Removed: " & CType(-int_MBBought / 1000000, String) & " MB; Bandwidth Balance after removal: " & CType(int_MBBalance / 1000000, String) & " MB; Employee: " & str_Employee
             Dim strSQL4 As String = "Insert into tblContractsModifications " & _
@@ -80,13 +80,13 @@ Partial Public Class clsMDBConn
             cmd1.ExecuteNonQuery()
 
             Transaction1.Commit()
-            MyOleDbConnection1.Dispose()
+            cmd1.Dispose()
             MyOleDbConnection1.Close()
             Return True
         Catch ex As Exception
             'roll back all commands in SQL
             Transaction1.Rollback()
-            MyOleDbConnection1.Dispose()
+            cmd1.Dispose()
             MyOleDbConnection1.Close()
 
             MsgBox(ex.Message & " 9", MsgBoxStyle.Critical)
@@ -156,7 +156,7 @@ Partial Public Class clsMDBConn
 
             cmd2.ExecuteNonQuery()
 
-            MyOleDbConnection1.Dispose()
+            cmd2.Dispose()
             MyOleDbConnection1.Close()
 
             Return True
@@ -267,7 +267,7 @@ Partial Public Class clsMDBConn
 
         Catch ex As Exception
             'roll back all commands in SQL
-            Transaction1.Rollback()
+            Transaction1?.Rollback()
             MyOleDbConnection1.Close()
 
             MsgBox(ex.Message & " 200811B-All", MsgBoxStyle.Critical)
@@ -317,7 +317,7 @@ Partial Public Class clsMDBConn
         Catch ex As Exception
             MsgBox(ex.Message & " 10", MsgBoxStyle.OkOnly)
             MyOleDbConnection1.Close()
-            adap1.Dispose()
+            adap1?.Dispose()
             Return 0
         End Try
 
@@ -391,7 +391,7 @@ Partial Public Class clsMDBConn
                                       "VALUES (?,?,?,?,?,?,?)"
             Dim strSQL3 As String = "Insert into tblContractPayments " & _
                                                     "(ContractID,SecondsBought,SecondsBalance,Amount,ShiftID,employee,MBbought,MBbalance) " & _
-                                                    "VALUES (" & int_ContractID & "," & int_SecondsBought & "," & int_SecondsBalance & "," & dbl_Cost & "," & int_ShiftID & ",?," & int_MBBought & "," & int_MBBalance & "" & ")"
+                                                    "VALUES (" & int_ContractID & "," & int_SecondsBought & "," & int_SecondsBalance & "," & Str(dbl_Cost) & "," & int_ShiftID & ",?," & int_MBBought & "," & int_MBBalance & "" & ")"
 
 
             Dim objgeneral As New ClsGeneral
@@ -448,13 +448,13 @@ Partial Public Class clsMDBConn
 
 
             Transaction1.Commit()
-            MyOleDbConnection1.Dispose()
+            cmd1.Dispose()
             MyOleDbConnection1.Close()
             Return True
         Catch ex As Exception
             'roll back all commands in SQL
             Transaction1.Rollback()
-            MyOleDbConnection1.Dispose()
+            cmd1.Dispose()
             MyOleDbConnection1.Close()
 
             MsgBox(ex.Message & " 9", MsgBoxStyle.Critical)
@@ -585,7 +585,7 @@ Partial Public Class clsMDBConn
                 Return 0
             End If
         Catch
-            adap.Dispose()
+            adap?.Dispose()
             MyOleDbConnection1.Close()
             Return 0
         End Try

@@ -155,7 +155,7 @@ Partial Public Class clsMDBConn
             MyOleDbConnection1.Open()
             MyOleDbCommand1.Connection = MyOleDbConnection1
             MyOleDbCommand1.ExecuteNonQuery()
-            MyOleDbConnection1.Dispose()
+            MyOleDbCommand1.Dispose()
             MyOleDbConnection1.Close()
             bln_toreturn = True
         Catch ex As Exception
@@ -189,7 +189,7 @@ Partial Public Class clsMDBConn
             MyOleDbConnection1.Open()
             MyOleDbCommand1.Connection = MyOleDbConnection1
             MyOleDbCommand1.ExecuteNonQuery()
-            MyOleDbConnection1.Dispose()
+            MyOleDbCommand1.Dispose()
             MyOleDbConnection1.Close()
             bln_toreturn = True
         Catch ex As Exception
@@ -273,7 +273,7 @@ Partial Public Class clsMDBConn
         Catch ex As Exception
             getTblIPvsPCName = DTtblIPvsPCName
             If MyOleDbDataAdapter1 IsNot Nothing Then
-                MyOleDbDataAdapter1.Dispose()
+                MyOleDbDataAdapter1?.Dispose()
             End If
             MyOleDbConnection1.Close()
         End Try

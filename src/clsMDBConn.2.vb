@@ -41,7 +41,7 @@ Partial Public Class clsMDBConn
 
         Catch excep As Exception
             getPSWDTimeforMostRecentUser = "-1,-1,-1,-1,-1"
-            UsersDataAdapter.Dispose()
+            UsersDataAdapter?.Dispose()
 
             MyOleDbConnection1.Close()
 
@@ -132,7 +132,7 @@ Partial Public Class clsMDBConn
 
         Catch excep As Exception
             getTbltimeCostPrepaidforExtending = user
-            UsersDataAdapter.Dispose()
+            UsersDataAdapter?.Dispose()
 
             MyOleDbConnection1.Close()
 
@@ -238,7 +238,7 @@ Partial Public Class clsMDBConn
 
         Catch excep As Exception
             getTbltimeCostContract = user
-            UsersDataAdapter.Dispose()
+            UsersDataAdapter?.Dispose()
 
             MyOleDbConnection1.Close()
 
@@ -283,7 +283,7 @@ Partial Public Class clsMDBConn
 
         Catch excep As Exception
             getPCs = user
-            UsersDataAdapter.Dispose()
+            UsersDataAdapter?.Dispose()
 
 
             MyOleDbConnection1.Close()
@@ -293,7 +293,7 @@ Partial Public Class clsMDBConn
 
     Public Function CreatePassword() As Integer
         Dim rnd As New Random
-        Dim affect As Integer = rnd.Next(1, 9)
+        Dim affect As Integer = rnd.Next(1, 1000)
         int_LatestPasswd += affect
         Return int_LatestPasswd
     End Function
@@ -322,7 +322,7 @@ Partial Public Class clsMDBConn
 
             user = DataSet1.Tables(0)
             If intCount > 0 Then
-                affect = rnd.Next(1, 2)
+                affect = rnd.Next(1, 1000)
                 CreatePasswordA = user.Rows(0).Item(0) + affect
 
                 UsersDataAdapter.Dispose()
@@ -340,7 +340,7 @@ Partial Public Class clsMDBConn
 
         Catch excep As Exception
             affect = -1
-            UsersDataAdapter.Dispose()
+            UsersDataAdapter?.Dispose()
             MyOleDbConnection1.Close()
 
             CreatePasswordA = affect
@@ -390,7 +390,7 @@ Partial Public Class clsMDBConn
             End If
 
         Catch excep As Exception
-            UsersDataAdapter.Dispose()
+            UsersDataAdapter?.Dispose()
 
             MyOleDbConnection1.Close()
             MsgBox("Error incurred while creating password. EvdaRex will be closed", MsgBoxStyle.Critical)
@@ -616,7 +616,7 @@ Partial Public Class clsMDBConn
         Catch excep As Exception
 
             CheckIFAcctISLoggedOff = -1
-            UsersDataAdapter.Dispose()
+            UsersDataAdapter?.Dispose()
 
             MyOleDbConnection1.Close()
 
@@ -674,7 +674,7 @@ Partial Public Class clsMDBConn
             arr(0) = "0"
             arr(1) = "0"
             CheckAddTimeContract = arr
-            UsersDataAdapter.Dispose()
+            UsersDataAdapter?.Dispose()
 
             MyOleDbConnection1.Close()
 
@@ -726,7 +726,7 @@ Partial Public Class clsMDBConn
         Catch excep As Exception
 
             CheckIFAcctISLoggedOffContract = -1
-            UsersDataAdapter.Dispose()
+            UsersDataAdapter?.Dispose()
 
             MyOleDbConnection1.Close()
 
@@ -785,7 +785,7 @@ Partial Public Class clsMDBConn
         Catch excep As Exception
 
             CheckIFAcctISLoggedOffDebtor = -1
-            UsersDataAdapter.Dispose()
+            UsersDataAdapter?.Dispose()
 
             MyOleDbConnection1.Close()
 
@@ -837,7 +837,7 @@ Partial Public Class clsMDBConn
         Catch excep As Exception
             MsgBox(excep.Message)
             CheckIFPCISBusyinTblPCs = -1
-            UsersDataAdapter.Dispose()
+            UsersDataAdapter?.Dispose()
 
             MyOleDbConnection1.Close()
 

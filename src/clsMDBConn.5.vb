@@ -47,7 +47,7 @@ Partial Public Class clsMDBConn
         Catch ex As Exception
             MsgBox(ex.Message & " 17")
             getHighestIDinTblSales = 0
-            adapter.Dispose()
+            adapter?.Dispose()
             MyOleDbConnection1.Close()
         End Try
 
@@ -331,22 +331,22 @@ Partial Public Class clsMDBConn
         ' AddMB, 13 MBLimit. Adding or reordering columns shifts every index.
         StrSQl = "Select ppassword,logontime,Addtime,duration,PCName,LoggedOff,ShiftID,Employee,blackprint,colorprint,MBuploads,MBDownloads,AddMB,MBLimit from tblTemp where ppassword = ?"
 
-        MyOleDbConnection1.Open()
-        adapter = New OleDbDataAdapter(StrSQl, MyOleDbConnection1)
-        adapter.SelectCommand.Parameters.AddWithValue("@ppassword", If(strPSWD, ""))
-        BalanceFromDB = New DataSet
-        rowsModified = adapter.Fill(BalanceFromDB, "YYY")
-        adapter.Dispose()
-        table = BalanceFromDB.Tables(0)
         Dim transaction As OleDbTransaction
-        ' The delete and the insert share one transaction, so a failure between them rolls back
-        ' and the session row is not lost. Open and Fill run before the Try, so errors there reach
-        ' the caller.
-        transaction = MyOleDbConnection1.BeginTransaction()
-        Dim myCmd As New OleDbCommand
-        myCmd.Transaction = transaction
-
         Try
+            MyOleDbConnection1.Open()
+            adapter = New OleDbDataAdapter(StrSQl, MyOleDbConnection1)
+            adapter.SelectCommand.Parameters.AddWithValue("@ppassword", If(strPSWD, ""))
+            BalanceFromDB = New DataSet
+            rowsModified = adapter.Fill(BalanceFromDB, "YYY")
+            adapter.Dispose()
+            table = BalanceFromDB.Tables(0)
+            ' The delete and the insert share one transaction, so a failure between them rolls back
+            ' and the session row is not lost. A failure in Open or Fill closes the connection and
+            ' returns False too.
+            transaction = MyOleDbConnection1.BeginTransaction()
+            Dim myCmd As New OleDbCommand
+            myCmd.Transaction = transaction
+
             If rowsModified > 0 Then
                 Dim strSqlDelete As String
                 strSqlDelete = "Delete from tblTemp where ppassword = ?"
@@ -405,9 +405,9 @@ Partial Public Class clsMDBConn
                 MyOleDbConnection1.Close()
             End If
         Catch
-            transaction.Rollback()
+            transaction?.Rollback()
 
-            adapter.Dispose()
+            adapter?.Dispose()
 
             MyOleDbConnection1.Close()
             TransferRecordToHighestID = False
@@ -459,7 +459,7 @@ Partial Public Class clsMDBConn
             End If
         Catch ex As Exception
             checkifPSWDandPCNameCoexistPrepaid = True
-            adapter.Dispose()
+            adapter?.Dispose()
             MyOleDbConnection1.Close()
         End Try
 
@@ -504,7 +504,7 @@ Partial Public Class clsMDBConn
             End If
         Catch ex As Exception
             checkifUsernameandPCNameCoexistContract = True
-            adapter.Dispose()
+            adapter?.Dispose()
             MyOleDbConnection1.Close()
         End Try
 
@@ -549,7 +549,7 @@ Partial Public Class clsMDBConn
             End If
         Catch ex As Exception
             checkifPSWDandPCNameCoexistDebtor = True
-            adapter.Dispose()
+            adapter?.Dispose()
             MyOleDbConnection1.Close()
         End Try
 
@@ -591,7 +591,7 @@ Partial Public Class clsMDBConn
 
         Catch ex As Exception
             getDSSecContrID4romtblContractNames = table
-            adapter.Dispose()
+            adapter?.Dispose()
             MyOleDbConnection1.Close()
 
         End Try

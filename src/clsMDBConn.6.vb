@@ -32,7 +32,7 @@ Partial Public Class clsMDBConn
             End If
 
         Catch ex As Exception
-            adp.Dispose()
+            adp?.Dispose()
             MyOleDbConnection1.Close()
             Return -1
         End Try
@@ -66,7 +66,7 @@ Partial Public Class clsMDBConn
             End If
 
         Catch ex As Exception
-            adp.Dispose()
+            adp?.Dispose()
             MyOleDbConnection1.Close()
             Return False
         End Try
@@ -106,7 +106,7 @@ Partial Public Class clsMDBConn
             End If
 
         Catch ex As Exception
-            adp.Dispose()
+            adp?.Dispose()
             MyOleDbConnection1.Close()
             Return False
         End Try
@@ -260,7 +260,7 @@ Partial Public Class clsMDBConn
             End If
         Catch ex As Exception
             MsgBox(ex.Message & " getHighestShiftNo")
-            adp.Dispose()
+            adp?.Dispose()
             MyOleDbConnection1.Close()
             Return -1
         End Try
@@ -305,7 +305,7 @@ Partial Public Class clsMDBConn
             End If
         Catch ex As Exception
             MsgBox(ex.Message & " CheckStatusofLatestShift")
-            adp.Dispose()
+            adp?.Dispose()
             MyOleDbConnection1.Close()
             Return -1
         End Try
@@ -365,7 +365,7 @@ Partial Public Class clsMDBConn
 
         Catch ex As Exception
             MsgBox(ex.Message & " CheckifUsernameexists")
-            adp.Dispose()
+            adp?.Dispose()
             MyOleDbConnection1.Close()
             Return False
         End Try
@@ -406,7 +406,7 @@ Partial Public Class clsMDBConn
             End If
 
         Catch ex As Exception
-            adp.Dispose()
+            adp?.Dispose()
             MyOleDbConnection1.Close()
             Return False
         End Try
@@ -440,7 +440,7 @@ Partial Public Class clsMDBConn
             End If
 
         Catch ex As Exception
-            adp.Dispose()
+            adp?.Dispose()
             MyOleDbConnection1.Close()
             Return False
         End Try
@@ -531,7 +531,7 @@ Partial Public Class clsMDBConn
             End If
 
         Catch ex As Exception
-            adp.Dispose()
+            adp?.Dispose()
             MyOleDbConnection1.Close()
             Return "-1"
         End Try
@@ -550,7 +550,7 @@ Partial Public Class clsMDBConn
             MyOleDbConnection1.Open()
             cmd.Connection = MyOleDbConnection1
             cmd.ExecuteNonQuery()
-            MyOleDbConnection1.Dispose()
+            cmd.Dispose()
             MyOleDbConnection1.Close()
             Return True
 
@@ -606,7 +606,7 @@ Partial Public Class clsMDBConn
             Me.MyOleDbConnection1.Open()
             cmd.Connection = Me.MyOleDbConnection1
             cmd.ExecuteNonQuery()
-            Me.MyOleDbConnection1.Dispose()
+            cmd.Dispose()
             Me.MyOleDbConnection1.Close()
             Return True
         Catch ex As Exception

@@ -64,7 +64,7 @@ Partial Public Class clsMDBConn
             MyOleDbCommand1.Connection = MyOleDbConnection1
             MyOleDbCommand1.ExecuteNonQuery()
 
-            MyOleDbConnection1.Dispose()
+            MyOleDbCommand1.Dispose()
             MyOleDbConnection1.Close()
 
             DeleteContractTimeCost = True
@@ -100,7 +100,7 @@ Partial Public Class clsMDBConn
             MyOleDbCommand1.Connection = MyOleDbConnection1
             MyOleDbCommand1.ExecuteNonQuery()
 
-            MyOleDbConnection1.Dispose()
+            MyOleDbCommand1.Dispose()
 
 
             MyOleDbConnection1.Close()
@@ -137,7 +137,7 @@ Partial Public Class clsMDBConn
             MyOleDbCommand1.Connection = MyOleDbConnection1
             MyOleDbCommand1.ExecuteNonQuery()
 
-            MyOleDbConnection1.Dispose()
+            MyOleDbCommand1.Dispose()
 
 
             MyOleDbConnection1.Close()
@@ -200,7 +200,7 @@ Partial Public Class clsMDBConn
             MyOleDbCommand1.Connection = MyOleDbConnection1
             MyOleDbCommand1.ExecuteNonQuery()
 
-            MyOleDbConnection1.Dispose()
+            MyOleDbCommand1.Dispose()
             MyOleDbConnection1.Close()
 
             DeleteProductsandPrices = True
@@ -231,7 +231,7 @@ Partial Public Class clsMDBConn
             MyOleDbCommand1.Connection = MyOleDbConnection1
             MyOleDbCommand1.ExecuteNonQuery()
 
-            MyOleDbConnection1.Dispose()
+            MyOleDbCommand1.Dispose()
 
 
             MyOleDbConnection1.Close()
@@ -265,7 +265,7 @@ Partial Public Class clsMDBConn
             MyOleDbCommand1.Connection = MyOleDbConnection1
             MyOleDbCommand1.ExecuteNonQuery()
 
-            MyOleDbConnection1.Dispose()
+            MyOleDbCommand1.Dispose()
 
 
             MyOleDbConnection1.Close()
@@ -307,7 +307,7 @@ Partial Public Class clsMDBConn
             MyOleDbCommand1.Connection = MyOleDbConnection1
             MyOleDbCommand1.ExecuteNonQuery()
 
-            MyOleDbConnection1.Dispose()
+            MyOleDbCommand1.Dispose()
 
 
             MyOleDbConnection1.Close()
@@ -384,14 +384,17 @@ Partial Public Class clsMDBConn
         Dim MyOleDbCommand1 As New OleDbCommand
         Try
 
-            ' Drops both tables in one statement and shows a message box either way.
-            StrInsert = "Drop Table tblDeleteme1,tblDeleteme2"
+            ' Drops the two tables one statement each (Jet drops one table a statement) and shows a
+            ' message box either way.
+            StrInsert = "Drop Table tblDeleteme1"
 
 
             MyOleDbCommand1.CommandText = StrInsert
 
             MyOleDbConnection1.Open()
             MyOleDbCommand1.Connection = MyOleDbConnection1
+            MyOleDbCommand1.ExecuteNonQuery()
+            MyOleDbCommand1.CommandText = "Drop Table tblDeleteme2"
             MyOleDbCommand1.ExecuteNonQuery()
             MyOleDbConnection1.Close()
             DeleteTable = True
@@ -543,7 +546,7 @@ Partial Public Class clsMDBConn
             MyOleDbConnection1.Open()
             MyOleDbCommand1.Connection = MyOleDbConnection1
             MyOleDbCommand1.ExecuteNonQuery()
-            MyOleDbConnection1.Dispose()
+            MyOleDbCommand1.Dispose()
             MyOleDbConnection1.Close()
             Return True
         Catch ex As Exception
@@ -808,7 +811,7 @@ Partial Public Class clsMDBConn
                 Catch ex As Exception
                     ' Rolls back every sales insert made in this loop, along with the reset if it
                     ' had already run.
-                    transaction.Rollback()
+                    transaction?.Rollback()
                     MyOleDbConnection1.Close()
                     MsgBox(ex.Message & " 20083", MsgBoxStyle.Critical)
                     resetAllContractbalancesOLD = -1

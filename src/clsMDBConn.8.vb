@@ -41,7 +41,7 @@ Partial Public Class clsMDBConn
         Catch ex As Exception
 
             checkifPCExistsInTblPCS = False
-            oledba.Dispose()
+            oledba?.Dispose()
             MyOleDbConnection1.Close()
         End Try
     End Function
@@ -83,7 +83,7 @@ Partial Public Class clsMDBConn
 
         Catch
             gettblContractmbbalance = datatable
-            oledba.Dispose()
+            oledba?.Dispose()
             MyOleDbConnection1.Close()
         End Try
     End Function
@@ -240,7 +240,7 @@ Partial Public Class clsMDBConn
                 resetAllContract = False
             End If
         Catch ex As Exception
-            oleTrans.Rollback()
+            oleTrans?.Rollback()
             MyOleDbConnection1.Close()
             MsgBox(ex.Message & " 200811", MsgBoxStyle.Critical)
             MyOleDbConnection1.Close()
@@ -377,7 +377,7 @@ Partial Public Class clsMDBConn
                     resetAllContractbalances = 1
                     Exit Function
                 Catch ex As Exception
-                    oleTrans.Rollback()
+                    oleTrans?.Rollback()
                     MyOleDbConnection1.Close()
                     MsgBox(ex.Message & " 20083", MsgBoxStyle.Critical)
                     resetAllContractbalances = -1

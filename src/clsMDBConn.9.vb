@@ -327,7 +327,7 @@ Partial Public Class clsMDBConn
                     strbandwidthState = "Bandwidth remained unlimited"
                 End If
 
-                strTail = "; " & cGeneral.hhmmssConverter(dtExists.Rows(x)(0)) & "->; " & cGeneral.hhmmssConverter(dtExists.Rows(x)(0)) & "; " & dtExists.Rows(x)(1) & "->0.0 MB " & "; " & strbandwidthState
+                strTail = "; " & cGeneral.hhmmssConverter(dtExists.Rows(x)(0)) & "->" & cGeneral.hhmmssConverter(dtExists.Rows(x)(0)) & "; " & dtExists.Rows(x)(1) & "->0.0 MB " & "; " & strbandwidthState
                 strHead = "Username: " & dtExists.Rows(x)(2) & strTail & "; " & "First name: " & dtExists.Rows(x)(3) & "; " & "Last name: " & dtExists.Rows(x)(4) & "; " & "FurtherID: " & dtExists.Rows(x)(5) & "; Staff member: " & g_str_employee
                 strActionName1 = "'Contract reset - All customers for (MB)',?," & int_ShiftID
                 strContractsModificationsC = "Insert into tblContractsModifications (ActionName,ActionRecord,ShiftID) VALUES (" & strActionName1 & ")"

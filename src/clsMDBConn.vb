@@ -46,7 +46,7 @@ Partial Public Class clsMDBConn
             MyOleDbConnection1.Close()
         Catch
             logonn = "No" & "," & "0"
-            myoleDbDataAdapter.Dispose()
+            myoleDbDataAdapter?.Dispose()
             MyOleDbConnection1.Close()
         End Try
     End Function
@@ -81,7 +81,7 @@ Partial Public Class clsMDBConn
             MyOleDbConnection1.Close()
         Catch
             logonnDebtor = "No" & "," & "0"
-            myoleDbDataAdapter.Dispose()
+            myoleDbDataAdapter?.Dispose()
             MyOleDbConnection1.Close()
         End Try
     End Function
@@ -129,7 +129,7 @@ Partial Public Class clsMDBConn
             MyOleDbConnection1.Close()
         Catch
             logonnContract = "WrongPSWD"
-            myoleDbDataAdapter.Dispose()
+            myoleDbDataAdapter?.Dispose()
             MyOleDbConnection1.Close()
         End Try
     End Function
@@ -330,7 +330,7 @@ Partial Public Class clsMDBConn
             MyOleDbConnection1.Close()
         Catch
             TransferAddSecUpdatePCName = False
-            myoleDbDataAdapter.Dispose()
+            myoleDbDataAdapter?.Dispose()
             MyOleDbConnection1.Close()
         End Try
     End Function
@@ -469,7 +469,7 @@ Partial Public Class clsMDBConn
             End If
         Catch
             CheckAddTimeOLD = 0
-            myoleDbDataAdapter.Dispose()
+            myoleDbDataAdapter?.Dispose()
             MyOleDbConnection1.Close()
         End Try
     End Function
@@ -506,7 +506,7 @@ Partial Public Class clsMDBConn
             End If
         Catch
             CheckAddTime = "0" & "," & "0"
-            myoleDbDataAdapter.Dispose()
+            myoleDbDataAdapter?.Dispose()
             MyOleDbConnection1.Close()
         End Try
     End Function
@@ -579,7 +579,7 @@ Partial Public Class clsMDBConn
                 GetPCKnowingArrayPos = "-1"
             End If
         Catch
-            myoleDbDataAdapter.Dispose()
+            myoleDbDataAdapter?.Dispose()
             MyOleDbConnection1.Close()
             GetPCKnowingArrayPos = "-1"
         End Try

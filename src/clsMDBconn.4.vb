@@ -67,7 +67,7 @@ Partial Public Class clsMDBConn
             mycmd.ExecuteNonQuery()
 
             myTrans.Commit()
-            MyOleDbConnection1.Dispose()
+            mycmd.Dispose()
             MyOleDbConnection1.Close()
             Return True
         Catch myException As Exception
@@ -107,7 +107,7 @@ Partial Public Class clsMDBConn
             mycmd.Connection = MyOleDbConnection1
             mycmd.ExecuteNonQuery()
 
-            MyOleDbConnection1.Dispose()
+            mycmd.Dispose()
             MyOleDbConnection1.Close()
             Return True
         Catch myException As Exception
@@ -145,7 +145,7 @@ Partial Public Class clsMDBConn
             mycmd.Connection = MyOleDbConnection1
             mycmd.ExecuteNonQuery()
 
-            MyOleDbConnection1.Dispose()
+            mycmd.Dispose()
             MyOleDbConnection1.Close()
             Return True
         Catch myException As Exception
@@ -224,7 +224,7 @@ Partial Public Class clsMDBConn
         Try
 
 
-            str_sql = "Select top 1 Round(Secondsbalance/60,1) as [balanceMin] from tblContractPayments where ContractID = ? order by  ID"
+            str_sql = "Select top 1 Round(Secondsbalance/60,1) as [balanceMin] from tblContractPayments where ContractID = ? order by  -ID"
 
             MyOleDbConnection1.Open()
             mydataAdapt = New OleDbDataAdapter(str_sql, MyOleDbConnection1)
@@ -286,7 +286,7 @@ Partial Public Class clsMDBConn
             MsgBox(myException.Message & " 10")
             getSecondsBalanceContract = 0
             MyOleDbConnection1.Close()
-            mydataAdapt.Dispose()
+            mydataAdapt?.Dispose()
         End Try
 
     End Function
@@ -317,7 +317,7 @@ Partial Public Class clsMDBConn
             myDataTable = myDataSet.Tables(0)
 
             If num_of_Records > 0 Then
-                intPassword = r.Next(1, 6)
+                intPassword = r.Next(1, 1000)
                 intPassword += myDataTable.Rows(0).Item(0)
                 mydataAdapt.Dispose()
                 MyOleDbConnection1.Close()
@@ -425,7 +425,7 @@ Partial Public Class clsMDBConn
             str_latestDebtorValues(2) = "-1"
             str_latestDebtorValues(3) = "-1"
             getlatestDebtorNameID = str_latestDebtorValues
-            mydataAdapt.Dispose()
+            mydataAdapt?.Dispose()
             MyOleDbConnection1.Close()
         End Try
 
@@ -582,7 +582,7 @@ Partial Public Class clsMDBConn
             End If
         Catch myException As Exception
             getProductandPrice = myDataTable
-            mydataAdapt.Dispose()
+            mydataAdapt?.Dispose()
             MyOleDbConnection1.Close()
         End Try
 
@@ -726,7 +726,7 @@ Partial Public Class clsMDBConn
             str_latestDebtorValues(0) = "-1"
             str_latestDebtorValues(1) = "-1"
             getPCUseCreationDateTime = str_latestDebtorValues
-            mydataAdapt.Dispose()
+            mydataAdapt?.Dispose()
             MyOleDbConnection1.Close()
         End Try
 

@@ -35,7 +35,7 @@ Partial Public Class clsMDBConn
             End If
 
         Catch ex As Exception
-            MyOleDbDataAdapter.Dispose()
+            MyOleDbDataAdapter?.Dispose()
             MyOleDbConnection1.Close()
             Return -1
         End Try
@@ -69,7 +69,7 @@ Partial Public Class clsMDBConn
             End If
 
         Catch ex As Exception
-            MyOleDbDataAdapter.Dispose()
+            MyOleDbDataAdapter?.Dispose()
             MyOleDbConnection1.Close()
             Return -1
         End Try
@@ -157,7 +157,7 @@ Partial Public Class clsMDBConn
                 Return -1
             End If
         Catch ex As Exception
-            MyOleDbDataAdapter.Dispose()
+            MyOleDbDataAdapter?.Dispose()
             MyOleDbConnection1.Close()
             Return -1
         End Try
@@ -191,7 +191,7 @@ Partial Public Class clsMDBConn
             MyOleDbConnection1.Close()
             Return arr
         Catch ex As Exception
-            MyOleDbDataAdapter.Dispose()
+            MyOleDbDataAdapter?.Dispose()
             MyOleDbConnection1.Close()
 
             arr(0) = "false"
@@ -228,7 +228,7 @@ Partial Public Class clsMDBConn
                 Return "-1"
             End If
         Catch ex As Exception
-            MyOleDbDataAdapter.Dispose()
+            MyOleDbDataAdapter?.Dispose()
             MyOleDbConnection1.Close()
             Return "-1"
         End Try
@@ -247,7 +247,7 @@ Partial Public Class clsMDBConn
             MyOleDbConnection1.Open()
             myOleDbCommand.Connection = MyOleDbConnection1
             myOleDbCommand.ExecuteNonQuery()
-            MyOleDbConnection1.Dispose()
+            myOleDbCommand.Dispose()
             MyOleDbConnection1.Close()
             Return True
         Catch ex As Exception
@@ -329,7 +329,7 @@ Partial Public Class clsMDBConn
         Catch ex As Exception
             Try
                 MsgBox1 = MsgBox(ex.Message & " 200841", MsgBoxStyle.Critical)
-                StrSQLtransaction.Rollback()
+                StrSQLtransaction?.Rollback()
                 MyOleDbConnection1.Close()
 
                 MyOleDbConnection1.Close()
@@ -351,7 +351,7 @@ Partial Public Class clsMDBConn
             MyOleDbConnection1.Open()
             MyOleDbCommand.Connection = MyOleDbConnection1
             MyOleDbCommand.ExecuteNonQuery()
-            MyOleDbConnection1.Dispose()
+            MyOleDbCommand.Dispose()
             MyOleDbConnection1.Close()
             Return True
         Catch ex As Exception
@@ -372,7 +372,7 @@ Partial Public Class clsMDBConn
             MyOleDbConnection1.Open()
             MyOleDbCommand.Connection = MyOleDbConnection1
             MyOleDbCommand.ExecuteNonQuery()
-            MyOleDbConnection1.Dispose()
+            MyOleDbCommand.Dispose()
             MyOleDbConnection1.Close()
             Return True
         Catch ex As Exception
@@ -478,11 +478,11 @@ Partial Public Class clsMDBConn
             MyOleDbCommand.Connection = MyOleDbConnection1
             MyOleDbCommand.ExecuteNonQuery()
             StrSQLtransaction.Commit()
-            MyOleDbConnection1.Dispose()
+            MyOleDbCommand.Dispose()
             MyOleDbConnection1.Close()
             Return True
         Catch ex As Exception
-            StrSQLtransaction.Rollback()
+            StrSQLtransaction?.Rollback()
             MyOleDbConnection1.Close()
             MsgBox(ex.Message & " 7", MsgBoxStyle.Critical)
             MyOleDbConnection1.Close()
@@ -505,7 +505,7 @@ Partial Public Class clsMDBConn
             MyOleDbConnection1.Open()
             MyOleDbCommand.Connection = MyOleDbConnection1
             MyOleDbCommand.ExecuteNonQuery()
-            MyOleDbConnection1.Dispose()
+            MyOleDbCommand.Dispose()
             MyOleDbConnection1.Close()
             Return True
         Catch ex As Exception

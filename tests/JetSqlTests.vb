@@ -121,7 +121,7 @@ Public Class JetSqlTests
     End Sub
 
     ' INSERT ... SELECT with the shift number as a parameter inside the SELECT and IIf(LimitMB=True,1,0);
-    ' Delete * from; Drop Table a,b.
+    ' Delete * from; Drop Table one table a statement, as Jet takes it.
     <Fact>
     Public Sub EndShiftArchivesOnlyThatShiftsSessions()
         FreshDatabase()
@@ -159,5 +159,76 @@ Public Class JetSqlTests
         Assert.True(f.Savetransaction())
         Assert.Equal(1.12D, Rows("Select Amount from tblSales")(0)(0))
         Assert.Equal(0, Rows("Select ID from tblTempSalesImmidiate").Count)
+    End Sub
+
+    ' The data layer's error paths: a call that finds the shared connection open (so Open fails) returns its
+    ' failure value and closes it; a call that succeeds leaves the object's connection usable; a failed delete
+    ' that never began its transaction closes the connection too.
+    <Fact>
+    Public Sub FailedAndFinishedCallsLeaveTheConnectionUsable()
+        FreshDatabase()
+        int_ShiftID = "1"
+        g_str_employee = "Admin"
+        Assert.True(New clsMDBConn().CreateNewSession("PC11", 5, "1 hour", "Prepaid", 3600, 10, "Admin", 0, 0))
+        Dim db As New clsMDBConn
+        db.MyOleDbConnection1.Open()
+        Assert.Equal("No,0", db.logonn("5", "PC11"))
+        db.MyOleDbConnection1.Open()
+        Assert.Equal("-1,-1,-1,-1,-1", db.getPSWDTimeforMostRecentUser("PC11"))
+        db.MyOleDbConnection1.Open()
+        Assert.True(db.checkifPSWDandPCNameCoexistPrepaid("5", "PC12"))
+        db.MyOleDbConnection1.Open()
+        Assert.Equal(-1, db.getAddtime("5"))
+        db.MyOleDbConnection1.Open()
+        Assert.False(db.TransferRecordToHighestID("5", "PC12", 0))
+        Assert.Equal(3600, db.getAddtime("5"))
+
+        Assert.True(db.EditPrintControlSettings("PDF", "1.5", "PDF2", "2", "2", "1"))
+        Assert.True(db.AddnewEmployee("mary", "mary1", "Mary Moyo"))
+        Assert.Equal("True", db.savePSWDServer("mary2", "mary"))
+        Assert.True(db.updatePCNameandPosition("Desk1", "11", "btn11", "127.0.0.1"))
+        Assert.Equal("PDF", db.getPrintControlSettings()(0))
+        Assert.Equal("mary2", db.getPSWDserver("mary"))
+
+        Assert.False(db.DeleteContractNames("nobody"))
+        Assert.Equal(ConnectionState.Closed, db.MyOleDbConnection1.State)
+    End Sub
+
+    ' Contract sales: the cost is written into the payment row with a decimal point whatever the culture, and
+    ' the last recorded balance is the newest payment's.
+    <Fact>
+    Public Sub ContractPaymentsKeepTheirCostAndLatestBalance()
+        FreshDatabase()
+        ThreeContractsWithTime()
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            Assert.True(New clsMDBConn().SellContract(1, "90 s", "Contract", 6.5, 90, 180, "Admin", "ann", 0, 0, True))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+        Assert.Equal(6.5D, Rows("Select Amount from tblContractPayments order by ID desc")(0)(0))
+        Assert.Equal("3", CStr(New clsMDBConn().getContractPCuseBalance("1")))
+    End Sub
+
+    ' A new password is the latest one plus a random step that is not confined to a few units.
+    <Fact>
+    Public Sub NewPasswordsDoNotFollowTheLastByAFewUnits()
+        FreshDatabase()
+        int_ShiftID = "1"
+        Assert.True(New clsMDBConn().CreateNewSession("PC11", 5, "1 hour", "Prepaid", 3600, 10, "Admin", 0, 0))
+        Assert.True(New clsMDBConn().CreateNewSessionDebtor("Ann", "PC12", 5, 1, 0, 1, "Admin"))
+        int_LatestPasswd = 5
+        Dim steps As New List(Of Integer)
+        For i = 1 To 5
+            Dim before = int_LatestPasswd
+            steps.Add(New clsMDBConn().CreatePassword() - before)
+            steps.Add(New clsMDBConn().CreatePasswordA() - 5)
+            steps.Add(New clsMDBConn().CreatePasswordDebtor() - 5)
+        Next
+        Assert.True(steps.All(Function(s) s >= 1))
+        Assert.True(steps.Where(Function(s, i) i Mod 3 = 0).Max() > 8)
+        Assert.True(steps.Where(Function(s, i) i Mod 3 = 1).Max() > 1)
+        Assert.True(steps.Where(Function(s, i) i Mod 3 = 2).Max() > 5)
     End Sub
 End Class

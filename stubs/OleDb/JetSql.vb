@@ -154,13 +154,10 @@ Namespace Global.System.Data.OleDb
 
             Select Case verb
                 Case "DROP"
-                    ' Jet drops several tables in one statement; SQLite one at a time.
+                    ' Jet drops one table a statement; a list of tables is a syntax error.
                     st.IsDdl = True
-                    If top.Count > 2 AndAlso top(1).IsWord("TABLE") Then
-                        For Each part As List(Of Tok) In SplitOn(top, 2, top.Count, ",")
-                            st.Sqls.Add("DROP TABLE " & Emit(part))
-                        Next
-                        Return st
+                    If top.Count > 2 AndAlso top(1).IsWord("TABLE") AndAlso SplitOn(top, 2, top.Count, ",").Count > 1 Then
+                        Throw New InvalidOperationException("Syntax error in DROP TABLE or DROP INDEX.")
                     End If
                 Case "CREATE", "ALTER"
                     st.IsDdl = True
