@@ -20,7 +20,7 @@ Public Class frmContractTimeandCost
     Private Sub txtMinutes_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMinutes.Leave
         If IsNumeric(txtMinutes.Text) = True Then
             Dim o_ClsGeneral As New ClsGeneral
-            txthhmmss.Text = o_ClsGeneral.hhmmssConverter(Val(txtMinutes.Text) * 60)
+            txthhmmss.Text = o_ClsGeneral.hhmmssConverter(CDbl(txtMinutes.Text) * 60)
         Else
             txthhmmss.Text = ""
         End If
@@ -71,7 +71,7 @@ Public Class frmContractTimeandCost
         Dim bb As Boolean
         ' Minutes are stored as seconds and MB as bytes at 1000 x 1000 per MB, e.g. 90 gives 5400
         ' and 2 MB gives 2000000.
-        bb = o_mdbconn.AddnewContracttimeandcost(txtProductName.Text, CStr(Val(txtMinutes.Text)) * 60, "1", txtCost.Text, "Contract", g_str_employee, int_ShiftID, CStr(Val(txtMB.Text)) * (1000 * _
+        bb = o_mdbconn.AddnewContracttimeandcost(txtProductName.Text, CStr(CDbl(txtMinutes.Text)) * 60, "1", txtCost.Text, "Contract", g_str_employee, int_ShiftID, CStr(CDbl(txtMB.Text)) * (1000 * _
         1000))
 
         ' The form stays open on a failed save so the entry can be retried.

@@ -376,6 +376,33 @@ Public Class SalesSettingsTests
         f.Close()
     End Sub
 
+    ' Minutes and MB are read in the locale that checks them numeric: 1,5 minutes and 2,5 MB in German.
+    <Fact>
+    Public Sub ContractProductTakesMinutesAndMBInTheLocale()
+        FreshDatabase()
+        int_ShiftID = "1"
+        g_str_employee = "Admin"
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        Dim f As New frmContractTimeCostMain
+        Try
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+            f.Show()
+            Dim a As New frmContractTimeandCost With {.myCaller = f}
+            a.Show()
+            a.txtMinutes.Text = "1,5"
+            a.txtMB.Text = "2,5"
+            a.txtCost.Text = "5"
+            a.txtProductName.Text = "Short"
+            Click(a, a.btnOK)
+            Assert.False(a.Visible)
+            Assert.Equal(New String()() {New String() {"Short", "90", "2500000"}},
+                         Values("Select ProductName, ttime, BBytes from tblTimeandCost"))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+            f.Close()
+        End Try
+    End Sub
+
     ' The old password is checked before the new one is saved, and login then takes only the new one.
     <Fact>
     Public Sub ServerPasswordChangeNeedsTheOldOneAndLoginTakesTheNew()
