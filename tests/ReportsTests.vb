@@ -155,6 +155,25 @@ Public Class ReportsTests
         f.Close()
     End Sub
 
+    ' The invoice number is the one the counter sale's slip prints (the sale stores it negated).
+    <Fact>
+    Public Sub InvoiceListsTheLinesOfThatInvoiceOnly()
+        MakeSales()
+        Dim n = -CInt(Rows("Select InvoiceID from tblSales where ProductCatGry = 'Drinks'")(0)(0))
+        Assert.True(n > 0)
+        Dim f As New frmInvoice
+        f.Show()
+        f.TextBox1.Text = CStr(n)
+        f.generate()
+        Dim rpt = Report(f.CrystalReportViewer1)
+        Assert.IsType(Of rptSalesDetailed)(rpt)
+        Assert.Equal("EvdaRex Internet Cafe", rpt.SummaryInfo.ReportAuthor)
+        Dim t = rpt.DataSource.Tables("tblSales")
+        Assert.Equal({"Coke"}, t.Rows.Cast(Of DataRow).Select(Function(r) Trim(r("productName"))).ToArray())
+        Assert.Equal(3D, CDec(t.Rows(0)("totalcost")))
+        f.Close()
+    End Sub
+
     <Fact>
     Public Sub ContractBalancesShowsEveryContractsTimeAndBandwidth()
         MakeSales()
