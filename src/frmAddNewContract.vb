@@ -41,7 +41,7 @@ Public Class frmAddNewContract
             If successful = True Then
                 ' The grid is repopulated before the row is selected, so the new account can be
                 ' found.
-                myCaller.setStudentNumber(Me.txtUsername.Text)
+                myCaller.setStudentNumber(Trim(Me.txtUsername.Text))
                 myCaller.PopulateGridView()
                 myCaller.SelectRowBasedOnStudentNo()
                 MsgBox("Customer details were successfully captured!" & vbLf & " You can now proceed to sell time to the customer before he/she can log onto any of your client PC's.", MsgBoxStyle.Exclamation)

@@ -115,13 +115,14 @@ Public Class frmContractTimeCostMain
         Try
             Dim bb As Boolean
             Dim o_mdbconn As New clsMDBConn
-            ' Any exception, such as having no current row, ends the click with nothing deleted.
+            ' Any exception, such as having no current row, ends the click with nothing deleted and
+            ' shows its message.
             Dim Selected As String = Me.DataGrid1.Item(Me.DataGrid1.CurrentCell.RowNumber, 3)
 
             bb = o_mdbconn.DeleteContractTimeCost(Selected)
             If bb = True Then populateGrid()
-        Catch
-
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Sub
 

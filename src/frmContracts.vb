@@ -256,12 +256,13 @@ Public Class frmContracts
                 Dim mycontracts As New clsMDBConn
                 Dim bl_success As Boolean
                 ' The record is identified by the trimmed username in column 0. The grid is
-                ' rebound only on success, and a failure gives no message.
+                ' rebound only on success, and an exception shows its message.
                 bl_success = mycontracts.DeleteContractNames(Trim(DataGrid1.Item(DataGrid1.CurrentCell.RowNumber, 0)))
                 If bl_success = True Then
                     populateGrid()
                 End If
-            Catch
+            Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Critical)
             End Try
 
         End If

@@ -289,7 +289,8 @@ Public Class frmContractsNew
                 ' The grid is reloaded only when the delete reports success.
                 If bl_deletedok = True Then PopulateGridView()
 
-            Catch
+            Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Critical)
             End Try
         End If
     End Sub
@@ -363,8 +364,8 @@ Public Class frmContractsNew
                 frm.txtcurrentB.Text = balancetable.Rows(0).Item(0)
                 frm.myCaller = Me
                 frm.ShowDialog()
-            Catch
-
+            Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Critical)
             End Try
         End If
     End Sub

@@ -23,7 +23,7 @@ Public Class frmCurrencysymbol
         combCurrency.Items.Add("R")
         combCurrency.Items.Add("€")
 
-        combCurrency.Items.Add(psymbol)
+        If psymbol <> "0" And Not combCurrency.Items.Contains(psymbol) Then combCurrency.Items.Add(psymbol)
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click

@@ -116,7 +116,7 @@ Public Class frmFraudCheck
         Me.CrystalReportViewer1.Visible = False
     End Sub
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
-        ' The IsNumeric checks must come first because CInt below throws on non-numeric text.
+        ' The IsNumeric checks must come first because CDbl below throws on non-numeric text.
         If IsNumeric(txtStartShiftNo.Text) = False Then
             MsgBox("Start shift no. must be numeric!", MsgBoxStyle.Critical)
             txtStartShiftNo.Focus()
@@ -128,7 +128,7 @@ Public Class frmFraudCheck
             Exit Sub
         End If
         ' An equal start and end is allowed. Only a start greater than the end is rejected.
-        If CInt(txtStartShiftNo.Text) > CInt(txtEndShiftno.Text) Then
+        If CDbl(txtStartShiftNo.Text) > CDbl(txtEndShiftno.Text) Then
             MsgBox("End shift number cannot be less than start shift number!", MsgBoxStyle.Critical)
             txtEndShiftno.Focus()
             Exit Sub
@@ -145,33 +145,36 @@ Public Class frmFraudCheck
         Dim conn As OleDb.OleDbConnection
         conn = New OleDb.OleDbConnection(connStr)
         conn.Open()
-        Dim sSQL As String
-        ' Both bounds are inclusive, so equal start and end numbers report a single shift. Rows
-        ' are sorted by shift, then by date within each shift.
-        sSQL = "SELECT ActionName,ActionRecord, DDate, ShiftID FROM tblContractsModifications where shiftID >= ? and shiftID <= ? order by shiftID,DDate"
-        Dim da As OleDb.OleDbDataAdapter
-        da = New OleDb.OleDbDataAdapter(sSQL, conn)
-        ' OLE DB ignores parameter names and fills the "?" placeholders by position, so the start
-        ' value must be added before the end value.
-        da.SelectCommand.Parameters.AddWithValue("@StartShift", CDbl(txtStartShiftNo.Text))
-        da.SelectCommand.Parameters.AddWithValue("@EndShift", CDbl(txtEndShiftno.Text))
-        Dim ds As DataSet
-        ds = New DataSet
-        da.Fill(ds, "DataTableFraudCheck")
+        Try
+            Dim sSQL As String
+            ' Both bounds are inclusive, so equal start and end numbers report a single shift. Rows
+            ' are sorted by shift, then by date within each shift.
+            sSQL = "SELECT ActionName,ActionRecord, DDate, ShiftID FROM tblContractsModifications where shiftID >= ? and shiftID <= ? order by shiftID,DDate"
+            Dim da As OleDb.OleDbDataAdapter
+            da = New OleDb.OleDbDataAdapter(sSQL, conn)
+            ' OLE DB ignores parameter names and fills the "?" placeholders by position, so the start
+            ' value must be added before the end value.
+            da.SelectCommand.Parameters.AddWithValue("@StartShift", CDbl(txtStartShiftNo.Text))
+            da.SelectCommand.Parameters.AddWithValue("@EndShift", CDbl(txtEndShiftno.Text))
+            Dim ds As DataSet
+            ds = New DataSet
+            da.Fill(ds, "DataTableFraudCheck")
 
-        Dim rptc As rptFraudCheck
-        rptc = New rptFraudCheck
-        Dim objeConn As clsMDBConn
-        objeConn = New clsMDBConn
-        rptc.SummaryInfo.ReportTitle = "FRAUD CHECK REPORT (RECORD OF MODIFICATIONS THAT WERE MADE TO CONTRACTS DATABASE) FOR SHIFT " & txtStartShiftNo.Text & " to " & txtEndShiftno.Text
-        rptc.SummaryInfo.ReportAuthor = objeConn.getCompanyDetails(0)
+            Dim rptc As rptFraudCheck
+            rptc = New rptFraudCheck
+            Dim objeConn As clsMDBConn
+            objeConn = New clsMDBConn
+            rptc.SummaryInfo.ReportTitle = "FRAUD CHECK REPORT (RECORD OF MODIFICATIONS THAT WERE MADE TO CONTRACTS DATABASE) FOR SHIFT " & txtStartShiftNo.Text & " to " & txtEndShiftno.Text
+            rptc.SummaryInfo.ReportAuthor = objeConn.getCompanyDetails(0)
 
-        rptc.SetDataSource(ds)
-        rptc.PrintOptions.PaperOrientation = PaperOrientation.Landscape
-        Me.CrystalReportViewer1.ReportSource = rptc
-        ' Fill has already copied the rows into the dataset, so the report does not need the open
-        ' connection.
-        conn.Close()
+            rptc.SetDataSource(ds)
+            rptc.PrintOptions.PaperOrientation = PaperOrientation.Landscape
+            Me.CrystalReportViewer1.ReportSource = rptc
+        Finally
+            ' Fill has already copied the rows into the dataset, so the report does not need the open
+            ' connection.
+            conn.Close()
+        End Try
     End Sub
     Sub makeAllinvisible()
         Me.GroupBox1.Visible = False

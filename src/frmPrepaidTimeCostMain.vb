@@ -121,7 +121,7 @@ Public Class frmPrepaidTimeCostMain
         Try
             Dim blcd As Boolean
             Dim objmdbConn As New clsMDBConn
-            ' This deletes by the hidden ID of the current row. Any exception is caught below,
+            ' This deletes by the hidden ID of the current row. Any exception is shown below,
             ' leaving the grid and the shutdown flag unchanged.
             blcd = objmdbConn.DeleteContractTimeCost(CStr(DataGrid1.Item(DataGrid1.CurrentCell.RowNumber, 3)))
 
@@ -132,8 +132,8 @@ Public Class frmPrepaidTimeCostMain
                 populateGrid()
             End If
 
-        Catch
-
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
 
     End Sub

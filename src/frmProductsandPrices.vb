@@ -106,12 +106,13 @@ Public Class frmProductsandPrices
         Try
             Dim myMDBConn As New clsMDBConn
             Dim myflag As Boolean
-            ' Errors are swallowed, and the grid is reloaded only when the delete reports success.
+            ' An exception shows its message, and the grid is reloaded only when the delete reports success.
             myflag = myMDBConn.DeleteProductsandPrices(DataGrid1.Item(DataGrid1.CurrentCell.RowNumber, 0))
             If myflag = True Then
                 populateGrid()
             End If
-        Catch
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
 
     End Sub

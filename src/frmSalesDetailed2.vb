@@ -10,7 +10,7 @@ Public Class frmSalesDetailed2
             MsgBox("End shift no. must be numeric!", MsgBoxStyle.Critical)
             txtEndShiftno.Focus()
             Exit Sub
-        ElseIf CType(txtStartShiftNo.Text, Integer) > CType(txtEndShiftno.Text, Integer) Then
+        ElseIf CDbl(txtStartShiftNo.Text) > CDbl(txtEndShiftno.Text) Then
             MsgBox("End shift number cannot be less than start shift number!", MsgBoxStyle.Critical)
             txtEndShiftno.Focus()
             Exit Sub
@@ -36,34 +36,37 @@ Public Class frmSalesDetailed2
               "Jet OLEDB:Registry Path="""";Jet OLEDB:Database Password=""YOUR_DB_PASSWORD"";"
             Dim myConn As New OleDb.OleDbConnection(myConnectStr)
             myConn.Open()
-            ' Megabytes are stored raw and divided by 1,000,000, so 2500000 shows as 2.5. The
-            ' total cost is amount plus mbcost, e.g. 10 + 2 = 12. Both ends of the shift range are
-            ' inclusive.
-            Dim strQuery As String = "SELECT Paymenttime, amount, mmegabytes/1000000 as mmegabytes,mbcost,amount + mbcost as totalcost,discount, productCatgry, productName,  qnty, id,shiftID" & _
-            " FROM tblSales where ShiftID >= ? and ShiftID <= ? order by id"
-            Dim myAdapter As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter(strQuery, myConn)
-            ' Jet binds ? placeholders by position, not by name, so the start value must be added
-            ' before the end value.
-            myAdapter.SelectCommand.Parameters.AddWithValue("@StartShift", CDbl(txtStartShiftNo.Text))
-            myAdapter.SelectCommand.Parameters.AddWithValue("@EndShift", CDbl(txtEndShiftno.Text))
-            Dim mySet As DataSet = New DataSet
-            myAdapter.Fill(mySet, "tblsalesdetailed2")
+            Try
+                ' Megabytes are stored raw and divided by 1,000,000, so 2500000 shows as 2.5. The
+                ' total cost is amount plus mbcost, e.g. 10 + 2 = 12. Both ends of the shift range are
+                ' inclusive.
+                Dim strQuery As String = "SELECT Paymenttime, amount, mmegabytes/1000000 as mmegabytes,mbcost,amount + mbcost as totalcost,discount, productCatgry, productName,  qnty, id,shiftID" & _
+                " FROM tblSales where ShiftID >= ? and ShiftID <= ? order by id"
+                Dim myAdapter As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter(strQuery, myConn)
+                ' Jet binds ? placeholders by position, not by name, so the start value must be added
+                ' before the end value.
+                myAdapter.SelectCommand.Parameters.AddWithValue("@StartShift", CDbl(txtStartShiftNo.Text))
+                myAdapter.SelectCommand.Parameters.AddWithValue("@EndShift", CDbl(txtEndShiftno.Text))
+                Dim mySet As DataSet = New DataSet
+                myAdapter.Fill(mySet, "tblsalesdetailed2")
 
-            Dim rpt As New rptSalesDetailed
-            Dim mdb As New clsMDBConn
+                Dim rpt As New rptSalesDetailed
+                Dim mdb As New clsMDBConn
 
-            rpt.SummaryInfo.ReportTitle = "DETAILED SALES REPORT FOR SHIFT " & txtStartShiftNo.Text & " to " & txtEndShiftno.Text
-            rpt.SummaryInfo.ReportComments = "(" & g_str_currency & ")"
-            ' Only the first element of the company details is used, as the report author.
-            rpt.SummaryInfo.ReportAuthor = mdb.getCompanyDetails()(0)
+                rpt.SummaryInfo.ReportTitle = "DETAILED SALES REPORT FOR SHIFT " & txtStartShiftNo.Text & " to " & txtEndShiftno.Text
+                rpt.SummaryInfo.ReportComments = "(" & g_str_currency & ")"
+                ' Only the first element of the company details is used, as the report author.
+                rpt.SummaryInfo.ReportAuthor = mdb.getCompanyDetails()(0)
 
 
-            rpt.SetDataSource(mySet)
-            rpt.PrintOptions.PaperOrientation = CrystalDecisions.Shared.PaperOrientation.Landscape
-            CrystalReportViewer1.ReportSource = rpt
-            myConn.Close()
-        Catch
-            MsgBox("There is no data to generate report!", MsgBoxStyle.Critical)
+                rpt.SetDataSource(mySet)
+                rpt.PrintOptions.PaperOrientation = CrystalDecisions.Shared.PaperOrientation.Landscape
+                CrystalReportViewer1.ReportSource = rpt
+            Finally
+                myConn.Close()
+            End Try
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Sub
     Sub makeAllinvisible()

@@ -123,9 +123,8 @@ Public Class frmSalesSummary
             Exit Sub
         End If
 
-        ' Both values passed IsNumeric above. CInt rounds any fraction and throws on values beyond
-        ' the Integer range.
-        If CInt(Me.txtStartShiftNo.Text) > CInt(Me.txtEndShiftno.Text) Then
+        ' Both values passed IsNumeric above. CDbl reads them as generate binds them.
+        If CDbl(Me.txtStartShiftNo.Text) > CDbl(Me.txtEndShiftno.Text) Then
 
             MsgBox("End shift number cannot be less than start shift number!", 16)
 
@@ -147,33 +146,36 @@ Public Class frmSalesSummary
 
         Dim cnn As New OleDb.OleDbConnection(cnnstr)
         cnn.Open()
-        ' The amount column adds MBCost, but rows are sorted by Sum(Amount) alone, descending. For
-        ' example, a category with Amount 50 and one with Amount 20 list 50 first, whatever their
-        ' MBCost.
-        str = "SELECT productCatgry, Sum(Amount + MBCost) as amount, Sum(Discount) as discount FROM tblSales where shiftID >= ? and shiftID <= ? group by productCatgry order by -Sum(Amount)"
-        Dim da As New OleDb.OleDbDataAdapter(str, cnn)
-        ' OLE DB binds ? placeholders by position, not by name, so these two must stay in this
-        ' order.
-        da.SelectCommand.Parameters.AddWithValue("@StartShift", CDbl(Me.txtStartShiftNo.Text))
-        da.SelectCommand.Parameters.AddWithValue("@EndShift", CDbl(Me.txtEndShiftno.Text))
+        Try
+            ' The amount column adds MBCost, but rows are sorted by Sum(Amount) alone, descending. For
+            ' example, a category with Amount 50 and one with Amount 20 list 50 first, whatever their
+            ' MBCost.
+            str = "SELECT productCatgry, Sum(Amount + MBCost) as amount, Sum(Discount) as discount FROM tblSales where shiftID >= ? and shiftID <= ? group by productCatgry order by -Sum(Amount)"
+            Dim da As New OleDb.OleDbDataAdapter(str, cnn)
+            ' OLE DB binds ? placeholders by position, not by name, so these two must stay in this
+            ' order.
+            da.SelectCommand.Parameters.AddWithValue("@StartShift", CDbl(Me.txtStartShiftNo.Text))
+            da.SelectCommand.Parameters.AddWithValue("@EndShift", CDbl(Me.txtEndShiftno.Text))
 
-        Dim ds As DataSet
+            Dim ds As DataSet
 
-        ds = New DataSet()
-        ' The table is named tblSales, matching the table name mapped in the designer's adapter.
-        da.Fill(ds, "tblSales")
-        Dim rpt As SalesSumarry = New SalesSumarry()
-        Dim xclsMDBConn As clsMDBConn = New clsMDBConn
-        ' A currency of "EUR" appears as "(EUR)".
-        rpt.SummaryInfo.ReportComments = "(" + g_str_currency + ")"
-        rpt.SummaryInfo.ReportTitle = "SALES SUMMARY FOR SHIFT " & txtStartShiftNo.Text & " to " & txtEndShiftNo.Text
-        rpt.SummaryInfo.ReportAuthor = xclsMDBConn.getCompanyDetails(0)
-        rpt.SetDataSource(ds)
-        rpt.PrintOptions.PaperOrientation = CrystalDecisions.Shared.PaperOrientation.Portrait
-        CrystalReportViewer1.ReportSource = rpt
-        ' Fill has already copied the rows into ds, so the report keeps its data after the
-        ' connection closes.
-        cnn.Close()
+            ds = New DataSet()
+            ' The table is named tblSales, matching the table name mapped in the designer's adapter.
+            da.Fill(ds, "tblSales")
+            Dim rpt As SalesSumarry = New SalesSumarry()
+            Dim xclsMDBConn As clsMDBConn = New clsMDBConn
+            ' A currency of "EUR" appears as "(EUR)".
+            rpt.SummaryInfo.ReportComments = "(" + g_str_currency + ")"
+            rpt.SummaryInfo.ReportTitle = "SALES SUMMARY FOR SHIFT " & txtStartShiftNo.Text & " to " & txtEndShiftNo.Text
+            rpt.SummaryInfo.ReportAuthor = xclsMDBConn.getCompanyDetails(0)
+            rpt.SetDataSource(ds)
+            rpt.PrintOptions.PaperOrientation = CrystalDecisions.Shared.PaperOrientation.Portrait
+            CrystalReportViewer1.ReportSource = rpt
+        Finally
+            ' Fill has already copied the rows into ds, so the report keeps its data after the
+            ' connection closes.
+            cnn.Close()
+        End Try
     End Sub
     Sub makeAllinvisible()
         With Me
