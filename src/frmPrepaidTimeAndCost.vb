@@ -13,7 +13,7 @@ Public Class frmPrepaidTimeAndCost
         If IsNumeric(txtMinutes.Text) Then
             Dim objGen As New ClsGeneral
             ' Passed in seconds; CInt rounds fractions, so 1.5 minutes gives 90.
-            txthhmmss.Text = objGen.hhmmssConverter(CInt(Val(txtMinutes.Text) * 60))
+            txthhmmss.Text = objGen.hhmmssConverter(CInt(CDbl(txtMinutes.Text) * 60))
         Else
             txthhmmss.Text = ""
         End If
@@ -61,13 +61,13 @@ Public Class frmPrepaidTimeAndCost
                 ' Minutes are stored as seconds and megabytes as bytes (decimal), e.g. 90 minutes
                 ' gives 5400 and 5 MB gives 5000000; the last argument is 1 only when the limit
                 ' box is checked.
-                blChek = objMDBConn.AddnewPrepaidtimeandcost(txtProductName.Text, CStr(Val(txtMinutes.Text)) * 60, "1", _
+                blChek = objMDBConn.AddnewPrepaidtimeandcost(txtProductName.Text, CStr(CDbl(txtMinutes.Text)) * 60, "1", _
                                                              txtCost.Text, "Prepaid", g_str_employee, int_ShiftID, _
-                                                             CStr(Val(txtMB.Text)) * 1000000, 1)
+                                                             CStr(CDbl(txtMB.Text)) * 1000000, 1)
             Else
-                blChek = objMDBConn.AddnewPrepaidtimeandcost(txtProductName.Text, CStr(Val(txtMinutes.Text)) * 60, "1", _
+                blChek = objMDBConn.AddnewPrepaidtimeandcost(txtProductName.Text, CStr(CDbl(txtMinutes.Text)) * 60, "1", _
                                                              txtCost.Text, "Prepaid", g_str_employee, int_ShiftID, _
-                                                             CStr(Val(txtMB.Text)) * 1000000, 0)
+                                                             CStr(CDbl(txtMB.Text)) * 1000000, 0)
             End If
 
             ' On a failed save the dialog stays open and the list is not refreshed.

@@ -397,6 +397,15 @@ Public Class SalesSettingsTests
             Assert.False(a.Visible)
             Assert.Equal(New String()() {New String() {"Short", "90", "2500000"}},
                          Values("Select ProductName, ttime, BBytes from tblTimeandCost"))
+            Dim p As New frmPrepaidTimeAndCost With {.myCaller = New frmPrepaidTimeCostMain}
+            p.Show()
+            p.txtMinutes.Text = "1,5"
+            p.chklimitMB.Checked = True
+            p.txtMB.Text = "2,5"
+            p.txtCost.Text = "5"
+            p.txtProductName.Text = "Short prepaid"
+            Click(p, p.btnOK)
+            Assert.Equal({"90", "2500000"}, Values("Select ttime, BBytes from tblTimeandCost where Productcategory = 'Prepaid'")(0))
         Finally
             Threading.Thread.CurrentThread.CurrentCulture = culture
             f.Close()
