@@ -269,8 +269,8 @@ Public Class Form1
 
         Else
             lblMode.Text = "Prepay mode"
-            lblMode.BackColor = Color.Red
             changeBackColor(Color.MediumSeaGreen)
+            lblMode.BackColor = Color.Red
         End If
         If CHKPaymenttype.Checked = True Then
             RdoCharge.Visible = True
@@ -371,9 +371,11 @@ Public Class Form1
             End If
             Return
         End If
-        ' CHKPaymenttype starts checked and hidden, so by default every non-contract click goes to
-        ' Prepayment. While unchecked, a non-contract click does nothing.
+        ' CHKPaymenttype starts unchecked and hidden, so by default every non-contract click goes to
+        ' Prepayment. While checked (postpay mode), a non-contract click goes to Postpayment.
         If CHKPaymenttype.Checked = True Then
+            Postpayment(PCposition)
+        Else
             Prepayment(PCposition)
         End If
     End Sub

@@ -229,6 +229,34 @@ Public Class BoxesTests
         f.Close()
     End Sub
 
+    ' The hidden mode box: unchecked (prepay, the start) a box click goes to Prepayment, checked (postpay) to
+    ' Postpayment; New session opens frmNewSession or frmNewSessionPost.
+    <Fact>
+    Public Sub PayModeSendsTheBoxClickToPrepayOrPostpay()
+        Dim f = Boxes(Function(x) x.RdoNewtime)
+        Dim shown As New List(Of String)
+        Dim tm As New Windows.Forms.Timer With {.Interval = 50}
+        AddHandler tm.Tick, Sub()
+                                For Each d In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso (TypeOf x Is frmNewSession OrElse TypeOf x Is frmNewSessionPost)).ToList()
+                                    shown.Add(d.GetType().Name)
+                                    d.Close()
+                                Next
+                            End Sub
+        tm.Start()
+        Try
+            Assert.False(f.CHKPaymenttype.Checked)
+            Click(f, f.btn11)
+            f.CHKPaymenttype.Checked = True
+            Click(f, f.btn11)
+            f.CHKPaymenttype.Checked = False
+            Click(f, f.btn11)
+        Finally
+            tm.Stop()
+        End Try
+        Assert.Equal({"frmNewSession", "frmNewSessionPost", "frmNewSession"}, shown)
+        f.Close()
+    End Sub
+
     <Fact>
     Public Sub TrialAllowsOnlyTheFirstBox()
         Dim f = Boxes(Function(x) x.RdoLogOff)
