@@ -156,7 +156,7 @@ Public Class FrmPrintControl
                         DataGridView1.Rows(cellcount).Cells(5).Value = "Offline"
                     ElseIf anInfo("StatusMask").ToString = "64" Then
                         DataGridView1.Rows(cellcount).Cells(5).Value = "Paperout"
-                    ElseIf anInfo("Notify").ToString = "128" Then
+                    ElseIf anInfo("StatusMask").ToString = "128" Then
                         DataGridView1.Rows(cellcount).Cells(5).Value = "Printed"
                     ElseIf anInfo("StatusMask").ToString = "256" Then
                         DataGridView1.Rows(cellcount).Cells(5).Value = "Deleted"
@@ -321,9 +321,7 @@ Public Class FrmPrintControl
             End If
 
             Dim Printer1Name As String = g_strPrinter1
-            ' Job IDs above 32767 do not fit Int16. The conversion throws, the Catch below
-            ' swallows it, and nothing is released.
-            Dim jobid As Int16 = Convert.ToInt16(DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(0).Value)
+            Dim jobid As Integer = Convert.ToInt32(DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(0).Value)
 
             'Pass both arguments because PrintServerName may be empty
             pServer = New PrintServer(PrintServerName, PrintSystemDesiredAccess.AdministrateServer)
@@ -380,7 +378,7 @@ Public Class FrmPrintControl
 
             Dim Printer1Name As String = g_strPrinter1
             Dim Printer2Name As String = g_strPrinter2
-            Dim jobid As Int16 = Convert.ToInt16(DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(0).Value)
+            Dim jobid As Integer = Convert.ToInt32(DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(0).Value)
 
             'Pass both arguments because PrintServerName may be empty
             pServer = New PrintServer(PrintServerName, PrintSystemDesiredAccess.AdministrateServer)
@@ -402,7 +400,6 @@ Public Class FrmPrintControl
                 jobinfo.Pause()
             Next
             Dim jobIDded As Integer
-            ' Job IDs are compared as text because jobid is Int16 and JobIdentifier is Integer.
             For Each jobinfo In jobInfoCollection
                 jobIDded = jobinfo.JobIdentifier
                 If (jobIDded.ToString = jobid.ToString) Then
@@ -476,7 +473,7 @@ Public Class FrmPrintControl
         End If
 
         Dim Printer1Name As String = g_strPrinter1
-        Dim jobid As Int16 = Convert.ToInt16(DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(0).Value)
+        Dim jobid As Integer = Convert.ToInt32(DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(0).Value)
 
         'Pass both arguments because PrintServerName may be empty
         pServer = New PrintServer(PrintServerName, PrintSystemDesiredAccess.AdministrateServer)
@@ -526,7 +523,7 @@ Public Class FrmPrintControl
 
         Dim Printer1Name As String = g_strPrinter1
         Dim Printer2Name As String = g_strPrinter2
-        Dim jobid As Int16 = Convert.ToInt16(DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(0).Value)
+        Dim jobid As Integer = Convert.ToInt32(DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(0).Value)
 
         'Pass both arguments because PrintServerName may be empty
         pServer = New PrintServer(PrintServerName, PrintSystemDesiredAccess.AdministrateServer)
@@ -604,11 +601,11 @@ Public Class FrmPrintControl
     ''' Runs on the UI thread, so the sleeps below block the form, and ticks never overlap.
     ''' </summary>
     Private Sub timerPrintMyQueue_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles timerPrintMyQueue.Tick
-        Dim jobid As Int16
+        Dim jobid As Integer
         Try
             ' Peek throws on an empty queue. That is the only way this timer turns itself off,
             ' after a final refresh.
-            jobid = CShort(myqueue.Peek)
+            jobid = CInt(myqueue.Peek)
             GroupBox1.Visible = True
             lblprinting.Text = "Busy printing JOBID:" & jobid
         Catch ex As Exception
@@ -682,7 +679,7 @@ Public Class FrmPrintControl
                 If bl_ok = True Then
                     Try
                         ' The head holds the grid's cell text, and this late-bound comparison with
-                        ' the Short is numeric. The check guards against removing an entry other
+                        ' the Integer is numeric. The check guards against removing an entry other
                         ' than the one processed.
                         If (myqueue.Peek = jobid) Then
                             myqueue.Dequeue()
