@@ -39,6 +39,7 @@ Public Class ClsGeneral
             stream.Close()
             client.Close()
         Catch
+            client.Close()
         End Try
     End Sub
 

@@ -470,7 +470,7 @@ Public Class MDIForm
                     Exit While
                 End While
 
-                SyncLock (thisThread)
+                SyncLock (Me)
                     ActiveThreads -= 1
                 End SyncLock
                 writer.Close()
@@ -502,7 +502,7 @@ Public Class MDIForm
             Dim ts As New ThreadStart(AddressOf ProcessRequest)
             newThread = New Thread(ts)
             newThread.Start()
-            SyncLock (newThread)
+            SyncLock (Me)
                 ActiveThreads += 1
             End SyncLock
             Timer1.Enabled = True
@@ -574,9 +574,11 @@ Public Class MDIForm
             stream.Close()
             client.Close()
         Catch
+            client.Close()
         End Try
     End Sub
     Sub Writeonbox(ByVal strPCName As String, ByVal intusedTime As Integer, ByVal dblBytes As Double, ByVal strType As String, ByVal strColour As Color, ByVal intSource As Integer, ByVal strPSWDD As String, ByVal dbl_Cost As Double, ByVal dbl_MBCost As Double) 'Writes time left on mdiform 
+        If frm1.InvokeRequired Then frm1.Invoke(Sub() Writeonbox(strPCName, intusedTime, dblBytes, strType, strColour, intSource, strPSWDD, dbl_Cost, dbl_MBCost)) : Exit Sub
         Try
             Dim lclclsconn As New clsMDBConn
             Dim strBtn As String = lclclsconn.getCmndBox(strPCName)
@@ -1026,6 +1028,7 @@ Public Class MDIForm
         End Try
     End Sub
     Sub WriteonboxOLD(ByVal strPCName As String, ByVal intusedTime As Integer, ByVal strType As String, ByVal strColour As Color, ByVal strMBDownload As String) 'Writes time that has already been used on mdiform
+        If frm1.InvokeRequired Then frm1.Invoke(Sub() WriteonboxOLD(strPCName, intusedTime, strType, strColour, strMBDownload)) : Exit Sub
         Try
             Dim lclclsconn As New clsMDBConn
             Dim strBtn As String = lclclsconn.getCmndBox(strPCName)
@@ -1135,7 +1138,8 @@ Public Class MDIForm
                 MenuItem3.Visible = False
                 MenuItem18.Visible = False
                 MenuItem8.Visible = False
-                Me.Close()
+                frm1.Visible = False
+                Me.Hide()
                 mycaller.setVisible()
                 myStr = "It is far more convenient for your  customers if passwords are small. Would you like to reset passwords to start counting from a single digit number?"
                 lclmsgBox = MsgBox(myStr, MsgBoxStyle.YesNo + MsgBoxStyle.Question)
@@ -1146,7 +1150,7 @@ Public Class MDIForm
                     If lclmsgBox = MsgBoxResult.Yes Then
                         If lclclsMDBConn.DeleteTblTemp() = True Then
                             MsgBox("Passwords were successfully reset!", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly)
-                            Me.Close()
+                            Me.Hide()
                         Else
                             MsgBox("Action failed", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
                         End If
@@ -1234,6 +1238,7 @@ Public Class MDIForm
     End Sub
 
     Function CheckboxColor(ByVal strPCName As String) As System.Drawing.Color
+        If frm1.InvokeRequired Then Return frm1.Invoke(Function() CheckboxColor(strPCName))
         Dim c As System.Drawing.Color
         Try
 

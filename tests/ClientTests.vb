@@ -160,6 +160,25 @@ Public Class ClientTests
         Assert.Equal({"No,0"}, Ask("7,PC11", "01"))
     End Sub
 
+    ' Once Form1 has its window, the box is painted on the window's own thread, as the cross-thread checks require.
+    <Fact>
+    Public Sub LogonPaintsTheShownBoxOnItsOwnThread()
+        OpenShift()
+        Dim frm1 = CType(GetType(MDIForm).GetField("frm1", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(srv), Form1)
+        frm1.Show()
+        Box().Text = "PC11"
+        Box().BackColor = Color.Black
+        Control.CheckForIllegalCrossThreadCalls = True
+        Try
+            PrepaidLoggedOn("PC11", 7)
+            Assert.Equal(Color.SteelBlue, Box().BackColor)
+            Assert.Equal(Lines("PC11", "01:00:00", "Left:250.0 MB", "PSWD:7"), Box().Text)
+        Finally
+            Control.CheckForIllegalCrossThreadCalls = False
+            frm1.Hide()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub PrepaidHeartbeatHandsOnSoldTimeUntilAcknowledged()
         OpenShift()

@@ -64,8 +64,48 @@ Public Class ReportsTests
         End Try
     End Sub
 
-    ' File > End current shift calls EndShiftB(getHighestShiftNo, Now, employee) and then closes MDIForm, which
-    ' ends the process, so the test stops at the database call.
+    ' File > End current shift calls EndShiftB(getHighestShiftNo, Now, employee); FileMenuEndsTheShiftAndReturnsToTheLogin
+    ' runs it through the menu.
+    ' After the question the shift is ended, the main window is hidden and the login shows again; then the
+    ' password reset is offered. The main window is not closed: closing it ends the process (MDIForm_close), so
+    ' a close is refused here and counted.
+    <Fact>
+    Public Sub FileMenuEndsTheShiftAndReturnsToTheLogin()
+        FreshDatabase()
+        g_str_employee = "Admin"
+        Assert.True(New clsMDBConn().StartNewShift(Now, "Admin"))
+        int_ShiftID = New clsMDBConn().getHighestShiftNo()
+        Assert.True(New clsMDBConn().CreateNewSession("PC11", 5, "1 hour", "Prepaid", 3600, 10, "Admin", 0, 0))
+        Dim login As New frmLogin
+        Dim m As New MDIForm
+        m.mycaller = login
+        Dim closes As Integer = 0
+        AddHandler m.FormClosing, Sub(sender, e)
+                                      closes += 1
+                                      e.Cancel = True
+                                  End Sub
+        Try
+            m.Show()
+            m.MenuItem3.PerformClick()
+            Assert.Equal(0, closes)
+            Assert.Equal({"Are you sure you wan't to end the current shift?",
+                          "It is far more convenient for your  customers if passwords are small. Would you like to reset passwords to start counting from a single digit number?",
+                          "You are about to reset customer passwords. To prevent customer disruption please make sure no customer is currently logged on before perfoming this operation, proceed?",
+                          "Passwords were successfully reset!"}, Messages)
+            Assert.IsType(Of Date)(Rows("Select ClosingDate from tblShifts")(0)(0))
+            Assert.Equal(0, Rows("Select * from tblTemp").Count)
+            Assert.False(m.Visible)
+            Assert.True(login.Visible)
+            Assert.True(m.MenuItem13.Visible)
+            Assert.Equal("EvdaRex Prepaid 2020 - No current shift - Admin", m.Text)
+        Finally
+            m.Timer1.Enabled = False
+            CType(GetType(MDIForm).GetField("Listener", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(m), Net.Sockets.TcpListener).Stop()
+            CType(GetType(MDIForm).GetField("frm1", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(m), Form).Dispose()
+            login.Close()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub EndingAShiftClosesItAndArchivesOnlyItsSessions()
         FreshDatabase()
