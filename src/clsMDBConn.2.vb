@@ -293,7 +293,7 @@ Partial Public Class clsMDBConn
 
     Public Function CreatePassword() As Integer
         Dim rnd As New Random
-        Dim affect As Integer = rnd.Next(1, 1000)
+        Dim affect As Integer = rnd.Next(1, 100)
         int_LatestPasswd += affect
         Return int_LatestPasswd
     End Function
@@ -322,7 +322,7 @@ Partial Public Class clsMDBConn
 
             user = DataSet1.Tables(0)
             If intCount > 0 Then
-                affect = rnd.Next(1, 1000)
+                affect = rnd.Next(1, 100)
                 CreatePasswordA = user.Rows(0).Item(0) + affect
 
                 UsersDataAdapter.Dispose()

@@ -317,7 +317,7 @@ Partial Public Class clsMDBConn
             myDataTable = myDataSet.Tables(0)
 
             If num_of_Records > 0 Then
-                intPassword = r.Next(1, 1000)
+                intPassword = r.Next(1, 100)
                 intPassword += myDataTable.Rows(0).Item(0)
                 mydataAdapt.Dispose()
                 MyOleDbConnection1.Close()

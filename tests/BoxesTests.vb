@@ -111,7 +111,7 @@ Public Class BoxesTests
         Dim temp = Rows("Select ppassword, LoggedOff from tblTemp order by ID")
         Assert.Equal(2, temp.Count)
         Assert.Equal(False, temp(1)(1))
-        Assert.InRange(CInt(temp(1)(0)), 4, 1002)
+        Assert.InRange(CInt(temp(1)(0)), 4, 102)
         f.Close()
     End Sub
 
