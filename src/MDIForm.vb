@@ -1117,6 +1117,7 @@ Public Class MDIForm
                 int_ShiftID = lclclsMDBConn.getHighestShiftNo()
                 frm1.MdiParent = Me
                 frm1.Show()
+                frm1.WindowState = FormWindowState.Maximized
                 setFormCaption()
             Else
                 MenuItem13.Visible = True
@@ -1138,6 +1139,9 @@ Public Class MDIForm
                 MenuItem3.Visible = False
                 MenuItem18.Visible = False
                 MenuItem8.Visible = False
+                ' Mono shows the menu bar of a maximized child as it was when it was first maximized, so the
+                ' hidden boxes window is restored first and this window shows its own menu again.
+                frm1.WindowState = FormWindowState.Normal
                 frm1.Visible = False
                 Me.Hide()
                 mycaller.setVisible()
