@@ -32,7 +32,7 @@ Public Class FrmOtherProducts
                 & "LEDB:Don't Copy Locale on Compact=False;Jet OLEDB:Compact Without Replica Repair=False;Je" _
                 & "t OLEDB:SFP=False"
             MyOleDbConnection1.Open()
-        Catch ex As ApplicationException
+        Catch ex As Exception
             MsgBox(ex.Message)
             End
         End Try
@@ -87,7 +87,7 @@ Public Class FrmOtherProducts
     Private Sub txtQty_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtQty.KeyDown
         Select Case e.KeyData
             Case Keys.Enter
-                save()
+                SaveOperation()
             Case Keys.Escape
                 Close()
         End Select
@@ -451,6 +451,9 @@ Public Class FrmOtherProducts
 
         Dim objPayment As New frmAmountOwing2
         objPayment.myCaller = Me
+        ' The invoice ID is worked out again here, so a sale saved since this form loaded is not
+        ' given the same number.
+        setInvoiceID()
         objPayment.setPCUseTimeandPSWD("", str_InvoiceID)
         ' Reset before the dialog so an earlier completed payment cannot trigger a second save.
         ' Only a true value set during the dialog records the sale.

@@ -28,15 +28,15 @@ Public Class frmAmountOwing2
             txtAmountTendered.Focus()
             Exit Sub
         End If
-        ' Val reads only the leading number of each text. An equal amount passes and gives zero
-        ' change.
-        If Val(myCaller.lbltotalAmntOwed.Text) > Val(txtAmountTendered.Text) Then
+        ' CDbl reads the text as IsNumeric does, separators included. An equal amount passes and
+        ' gives zero change.
+        If CDbl(myCaller.lbltotalAmntOwed.Text) > CDbl(txtAmountTendered.Text) Then
             MsgBox("Amount tendered is not enough!", MsgBoxStyle.Critical)
             txtAmountTendered.Focus()
             Exit Sub
         End If
-        ' This is set before the print branch, so it stays True even when the early exit below
-        ' leaves this form open.
+        ' This is set before the print branch; the early exit below sets it back, as it leaves
+        ' this form open.
         g_blCompleteTransaction = True
         If chkPrintinvoice.Checked Then
             '1) Print sales here.
@@ -47,7 +47,8 @@ Public Class frmAmountOwing2
                 'user logged on to  a computer.
                 If myCaller.DataGrid1.VisibleRowCount = 0 Then
                     ' Returns without printing, without saving the print setting and without
-                    ' closing the form.
+                    ' closing the form, so the transaction is not complete.
+                    g_blCompleteTransaction = False
                     Exit Sub
                 End If
             End If
@@ -78,10 +79,11 @@ Public Class frmAmountOwing2
             If strPcusetime <> "" Then
                 'user logged on to  a computer.
             End If
-            If myCaller.DataGrid1.VisibleRowCount > 0 Then
+            If CType(myCaller.DataGrid1.DataSource, DataTable).Rows.Count > 0 Then
                 ' Grid columns: 2 is quantity, 0 is description, 4 is amount. The widths 5 + 16 +
-                ' 8 fill the 29 columns, and LSet cuts longer text to fit.
-                For int_count = 0 To myCaller.DataGrid1.VisibleRowCount - 1
+                ' 8 fill the 29 columns, and LSet cuts longer text to fit. Every row of the bill is
+                ' printed, also those scrolled out of sight.
+                For int_count = 0 To CType(myCaller.DataGrid1.DataSource, DataTable).Rows.Count - 1
                     strtemp = myCaller.DataGrid1.Item(int_count, 4)
                     'print description... use LSet to align text to left and RSet for amounts and digits to align to the right.
 
@@ -93,11 +95,11 @@ Public Class frmAmountOwing2
             ' 18 + 11 = 29. The total is printed as the label shows it, without reformatting.
             SetTexttoprint(RSet("Total due   ", 18) & RSet(myCaller.lbltotalAmntOwed.Text, 11))
             SetTexttoprint(RSet("----------", 29))
-            SetTexttoprint(RSet("Amount tendered   ", 18) & RSet(Format(Val(txtAmountTendered.Text), "#0.00"), 11))
+            SetTexttoprint(RSet("Amount tendered   ", 18) & RSet(Format(CDbl(txtAmountTendered.Text), "#0.00"), 11))
             SetTexttoprint(RSet("----------", 29))
             Dim dblChange As Double
             ' For example, 50 - 37.5 gives 12.50. The check above keeps this from going negative.
-            dblChange = Val(txtAmountTendered.Text) - Val(myCaller.lbltotalAmntOwed.Text)
+            dblChange = CDbl(txtAmountTendered.Text) - CDbl(myCaller.lbltotalAmntOwed.Text)
             SetTexttoprint(RSet("Change   ", 18) & RSet(Format(dblChange, "#0.00"), 11))
             SetTexttoprint(RSet("----------", 29))
             SetTexttoprint("-----------------------------")
@@ -127,7 +129,7 @@ Public Class frmAmountOwing2
         Dim frmChangeDialog As New frmChange
         ' The change is worked out again here because dblChange exists only when a slip is
         ' printed.
-        frmChangeDialog.displayChange(CStr(Val(txtAmountTendered.Text) - Val(myCaller.lbltotalAmntOwed.Text)))
+        frmChangeDialog.displayChange(CStr(CDbl(txtAmountTendered.Text) - CDbl(myCaller.lbltotalAmntOwed.Text)))
         Me.Visible = False
         frmChangeDialog.ShowDialog()
     End Sub

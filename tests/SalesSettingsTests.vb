@@ -41,6 +41,11 @@ Public Class SalesSettingsTests
         Return Rows(sql).Cast(Of DataRow)().Select(Function(r) r.ItemArray.Select(Function(v) CStr(v)).ToArray()).ToArray()
     End Function
 
+    ' A key pressed in a control, as its KeyDown handler gets it.
+    Private Sub Press(ByVal c As Control, ByVal k As Keys)
+        GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, New Object() {New KeyEventArgs(k)})
+    End Sub
+
     <Fact>
     Public Sub ProductIsAddedEditedAndDeleted()
         FreshDatabase()
@@ -155,6 +160,43 @@ Public Class SalesSettingsTests
         Assert.Equal(1, New clsMDBConn().getPrintSlip())
     End Sub
 
+    ' The slip lists every line of the bill, also the lines scrolled out of the grid's sight.
+    <Fact>
+    Public Sub SlipListsEveryLineOfALongBill()
+        FreshDatabase()
+        int_ShiftID = "1"
+        g_str_employee = "Admin"
+        Assert.True(New clsMDBConn().AddnewProductsandPrices("Chips", "Snacks", "9.50", "0"))
+        Assert.True(New clsMDBConn().SaveTaxInvoiceSettings("Test Cafe", "Tax Invoice", "Thank you", "Come again", 0, "NoSuchPrinter"))
+        Assert.True(New clsMDBConn().setPrintSlip(1))
+        Dim f As New FrmOtherProducts
+        Try
+            f.Show()
+            For i = 1 To 12
+                f.CombProductName.SelectedItem = "Chips"
+                f.txtQty.Text = CStr(i)
+                Click(f, f.btnSave)
+            Next
+            Assert.True(f.DataGrid1.VisibleRowCount < 12)
+            Dim slip As String = Nothing, change As String = Nothing
+            WhenShown(Of frmChange)(Sub(d) change = d.txtChange.Text)
+            WhenShown(Of frmAmountOwing2)(Sub(d)
+                                              d.txtAmountTendered.Text = "800"
+                                              d.btnPaid.PerformClick()
+                                              slip = d.TextToBePrinted
+                                          End Sub)
+            Click(f, f.btnPayment)
+            Checked()
+            Assert.Equal("59.00", change)
+            Assert.Equal(Enumerable.Range(1, 12).Reverse().Select(Function(i) LSet(CStr(i), 5) & LSet("Chips", 16) & RSet(Format(9.5 * i, "#0.00"), 8)),
+                         slip.Split(CChar(vbLf)).Where(Function(l) l.Contains("Chips")))
+        Finally
+            If Not f.IsDisposed Then f.Close()
+            f.MyOleDbConnection1.Close()
+        End Try
+        Assert.Equal(12, Rows("Select * from tblSales").Count)
+    End Sub
+
     <Fact>
     Public Sub DiscountCannotBeAbovePriceTimesQuantity()
         FreshDatabase()
@@ -175,6 +217,32 @@ Public Class SalesSettingsTests
             Click(f, f.btnSave)
             Assert.Equal("0.00", f.lbltotalAmntOwed.Text)
             Assert.Equal(1, Rows("Select * from tblTempSalesImmidiate").Count)
+        Finally
+            If Not f.IsDisposed Then f.Close()
+            f.MyOleDbConnection1.Close()
+        End Try
+    End Sub
+
+    ' Enter in the quantity box saves the line as the Save button does, so a discount needs its reason.
+    <Fact>
+    Public Sub EnterInTheQuantityBoxAsksForTheDiscountReason()
+        FreshDatabase()
+        int_ShiftID = "1"
+        g_str_employee = "Admin"
+        Assert.True(New clsMDBConn().AddnewProductsandPrices("Chips", "Snacks", "9.50", "0"))
+        Dim f As New FrmOtherProducts
+        Try
+            f.Show()
+            f.CombProductName.SelectedItem = "Chips"
+            f.txtQty.Text = "2"
+            f.txtDisc.Text = "1"
+            Press(f.txtQty, Keys.Enter)
+            Assert.Equal({"Reason for discount required!"}, Messages)
+            Assert.Equal(0, Rows("Select * from tblTempSalesImmidiate").Count)
+            f.txtCommentOther.Text = "broken"
+            Press(f.txtQty, Keys.Enter)
+            Assert.Equal(New String()() {New String() {"Chips ", "2", "1", "broken"}},
+                         Values("Select ProductName, Quantity, Discount, Comment from tblTempSalesImmidiate"))
         Finally
             If Not f.IsDisposed Then f.Close()
             f.MyOleDbConnection1.Close()
