@@ -87,7 +87,7 @@ Public Class frmSellContractTime
 
         Select Case int_keycode
             Case Keys.Enter
-                Sell()
+                btnOK_Click(sender, e)
             Case Keys.Escape
                 Me.Close()
         End Select

@@ -191,6 +191,20 @@ Public Class ContractsTests
         Assert.Equal("1 hour 100MB-mokoena", Rows("Select ProductName from tblSales order by ID")(0)(0))
     End Sub
 
+    ' Enter in the product box sells as the Sell button does, so with no product chosen it asks for one.
+    <Fact>
+    Public Sub EnterInTheProductBoxNeedsAProduct()
+        Contracts()
+        SelectRow(1)
+        ClickWithDialog(Of frmSellContractTime)(F.btnSell, Sub(d)
+                                                               GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+                                                                   Invoke(d.CombProductName, New Object() {New KeyEventArgs(Keys.Enter)})
+                                                               Assert.True(d.Visible)
+                                                           End Sub)
+        Assert.Equal({"Product name required!"}, Messages)
+        Assert.Equal(0, Rows("Select ID from tblContractPayments").Count)
+    End Sub
+
     <Fact>
     Public Sub RemoveMBTakesFromALimitedContractAndRefusesAnUnlimitedOne()
         Contracts()
