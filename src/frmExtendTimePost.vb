@@ -129,11 +129,17 @@ Public Class frmExtendTimePost
             txtCustName.Focus()
             Exit Sub
         End If
+        If int_DGrowcount < 1 Then
+            MsgBox("No record available to extend/logoff!", MsgBoxStyle.Critical)
+            Exit Sub
+        End If
 
         ' Column 5 is read as the row ID and column 4 as the customer name, matching the order the
         ' column styles are added in populateGrid. Reordering the styles or query columns changes
         ' what these indexes read.
         IsEdited = Conn.EditDebtor(txtCustName.Text, DataGrid1.Item(DataGrid1.CurrentCell.RowNumber, 5), 0, 0)
+        ' EditDebtor shows its own error; the session is not extended then.
+        If Not IsEdited Then Exit Sub
 
         ' The station button shows the PC name, the status and the password column on three lines
         ' separated by vbLf.
@@ -149,12 +155,20 @@ Public Class frmExtendTimePost
         Dim intsure As Integer
         Dim conDatabase As New clsMDBConn
 
+        If int_DGrowcount < 1 Then
+            MsgBox("No record available to extend/logoff!", MsgBoxStyle.Critical)
+            Exit Sub
+        End If
         Dim strSure As String = "Are you sure you wan't to log off post payment " & DataGrid1.Item(DataGrid1.CurrentCell.RowNumber, 0) & "?"
 
         intsure = MsgBox(strSure, MsgBoxStyle.YesNo + MsgBoxStyle.Question)
 
         If intsure = MsgBoxResult.Yes Then
             logoutcmd = conDatabase.LoggoffinDbaseDebtor(DataGrid1.Item(DataGrid1.CurrentCell.RowNumber, 0), DataGrid1.Item(DataGrid1.CurrentCell.RowNumber, 1))
+            If Not logoutcmd Then
+                MsgBox("Log off failed!", MsgBoxStyle.Critical)
+                Exit Sub
+            End If
             ' Per the logoff flow, passing 0 frees the computer after the debtor row is logged
             ' off.
             conDatabase.MakePCBusy(DataGrid1.Item(DataGrid1.CurrentCell.RowNumber, 0), 0)

@@ -359,8 +359,8 @@ Public Class frmSellDebtor
 
     Public Sub setInvoiceID()
         Dim obj As New clsMDBConn
-        ' The invoice number is fixed when the form loads, as the highest tblSales ID plus one. It
-        ' is not recomputed at payment time.
+        ' The invoice number is the highest tblSales ID plus one. It is worked out when the form
+        ' loads and again at payment time, so two forms open at once do not share one number.
         str_InvoiceID = CType((obj.getHighestIDinTblSales() + 1), String) 'a single, unique references to each transaction
     End Sub
 
@@ -463,6 +463,7 @@ Public Class frmSellDebtor
         ' All sales rows and the removal of the tab share one transaction. If any insert fails,
         ' the rollback leaves the tab and its product lines as they were, so the payment can be
         ' retried.
+        setInvoiceID()
         Dim trans As OleDb.OleDbTransaction = MyOleDbConnection1.BeginTransaction()
         cmd.Transaction = trans
 
