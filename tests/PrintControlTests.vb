@@ -135,11 +135,13 @@ Public Class PrintControlTests
         Assert.False(bl_printcontrolvisible)
     End Sub
 
+    ' The spooler's job IDs are 32-bit: the ticked job has an ID above 32767.
     <Fact>
     Public Sub TickedJobIsPrintedAndLeavesTheQueueWhileTheOtherStaysHeld()
         StartLicensed()
         Dim id1 = QueueJob("PDF", "report.docx", 3)
-        Dim id2 = QueueJob("PDF2", "photos.pdf", 4)
+        Dim id2 = 40001
+        File.Move(Path.Combine(q2, QueueJob("PDF2", "photos.pdf", 4) & ".job"), Path.Combine(q2, id2 & ".job"))
         Dim f = OpenPrintControl()
 
         Click(f, f.btnPrintBulk)
@@ -161,36 +163,13 @@ Public Class PrintControlTests
         f.Close()
     End Sub
 
-    ' The spooler's job IDs are 32-bit: a job with an ID above 32767 is printed by the bulk print and can be deleted.
-    <Fact>
-    Public Sub JobsWithIDsAbove32767ArePrintedAndDeleted()
-        StartLicensed()
-        File.Move(Path.Combine(q1, QueueJob("PDF", "report.docx", 3) & ".job"), Path.Combine(q1, "40000.job"))
-        File.Move(Path.Combine(q2, QueueJob("PDF2", "photos.pdf", 4) & ".job"), Path.Combine(q2, "40001.job"))
-        Dim f = OpenPrintControl()
-        Dim row = Function(id As String) Enumerable.Range(0, 2).Single(Function(r) Cells(f, r)(0) = id)
-
-        f.DataGridView1.Rows(row("40000")).Cells(9).Value = True
-        Click(f, f.btnPrintBulk)
-        Dim until = Now.AddSeconds(20)
-        Do While f.timerPrintMyQueue.Enabled AndAlso Now < until
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Loop
-        Assert.False(Queued(q1, 40000))
-        Assert.True(Queued(q2, 40001))
-
-        f.DataGridView1.CurrentCell = f.DataGridView1.Rows(0).Cells(2)
-        Click(f, f.btnDelete)
-        Assert.False(Queued(q2, 40001))
-        f.Close()
-    End Sub
-
+    ' The job to delete has an ID above 32767.
     <Fact>
     Public Sub DeleteCancelsTheSelectedJobAfterConfirmation()
         StartLicensed()
         Dim id1 = QueueJob("PDF", "report.docx", 3)
-        Dim id2 = QueueJob("PDF2", "photos.pdf", 4)
+        Dim id2 = 40001
+        File.Move(Path.Combine(q2, QueueJob("PDF2", "photos.pdf", 4) & ".job"), Path.Combine(q2, id2 & ".job"))
         Dim f = OpenPrintControl()
         f.DataGridView1.CurrentCell = f.DataGridView1.Rows(1).Cells(2)
 

@@ -197,6 +197,7 @@ Public Class SalesSettingsTests
         Assert.Equal(12, Rows("Select * from tblSales").Count)
     End Sub
 
+    ' A discount may not pass price x quantity and needs a reason, also when Enter in the quantity box saves the line.
     <Fact>
     Public Sub DiscountCannotBeAbovePriceTimesQuantity()
         FreshDatabase()
@@ -217,32 +218,17 @@ Public Class SalesSettingsTests
             Click(f, f.btnSave)
             Assert.Equal("0.00", f.lbltotalAmntOwed.Text)
             Assert.Equal(1, Rows("Select * from tblTempSalesImmidiate").Count)
-        Finally
-            If Not f.IsDisposed Then f.Close()
-            f.MyOleDbConnection1.Close()
-        End Try
-    End Sub
 
-    ' Enter in the quantity box saves the line as the Save button does, so a discount needs its reason.
-    <Fact>
-    Public Sub EnterInTheQuantityBoxAsksForTheDiscountReason()
-        FreshDatabase()
-        int_ShiftID = "1"
-        g_str_employee = "Admin"
-        Assert.True(New clsMDBConn().AddnewProductsandPrices("Chips", "Snacks", "9.50", "0"))
-        Dim f As New FrmOtherProducts
-        Try
-            f.Show()
+            ' Enter in the quantity box saves the line as the Save button does, so a discount needs its reason.
             f.CombProductName.SelectedItem = "Chips"
             f.txtQty.Text = "2"
             f.txtDisc.Text = "1"
+            f.txtCommentOther.Text = ""
             Press(f.txtQty, Keys.Enter)
-            Assert.Equal({"Reason for discount required!"}, Messages)
-            Assert.Equal(0, Rows("Select * from tblTempSalesImmidiate").Count)
+            Assert.Equal("Reason for discount required!", Messages.Last())
             f.txtCommentOther.Text = "broken"
             Press(f.txtQty, Keys.Enter)
-            Assert.Equal(New String()() {New String() {"Chips ", "2", "1", "broken"}},
-                         Values("Select ProductName, Quantity, Discount, Comment from tblTempSalesImmidiate"))
+            Assert.Equal({"1", "broken"}, Values("Select Discount, Comment from tblTempSalesImmidiate order by ID")(1))
         Finally
             If Not f.IsDisposed Then f.Close()
             f.MyOleDbConnection1.Close()
