@@ -171,6 +171,8 @@ Partial Class Form1
         '
         'CHKPaymenttype
         '
+        Me.CHKPaymenttype.Checked = False
+        Me.CHKPaymenttype.CheckState = System.Windows.Forms.CheckState.Unchecked
         Me.CHKPaymenttype.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.CHKPaymenttype.ForeColor = System.Drawing.Color.Red
         Me.CHKPaymenttype.Location = New System.Drawing.Point(440, 48)

@@ -156,6 +156,10 @@ Public Class frmtransferPost
         ' renamed to the new PC.
         If int_response = vbYes Then
             bln = myClsMDBConn.LoggoffinDbaseDebtor(DataGrid1.Item(DataGrid1.CurrentCell.RowNumber, 0), DataGrid1.Item(DataGrid1.CurrentCell.RowNumber, 2))
+            If Not bln Then
+                MsgBox("Log off failed!", MsgBoxStyle.Critical)
+                Exit Sub
+            End If
             myClsMDBConn.MakePCBusy(DataGrid1.Item(DataGrid1.CurrentCell.RowNumber, 0), 0)
 
         ElseIf int_response = vbNo Then
@@ -170,8 +174,8 @@ Public Class frmtransferPost
         'Now time to update Customer Database with this new debtor's PCName
         bln = myClsMDBConn.EditDebtor(DataGrid1.Item(DataGrid1.CurrentCell.RowNumber, 4), DataGrid1.Item(DataGrid1.CurrentCell.RowNumber, 5), 0, 0)
 
-        ' bln was overwritten by EditDebtor, so only that result picks the message. On failure the
-        ' form stays open, and the logoff and rename above stay as they are.
+        ' bln is overwritten by EditDebtor, so that result picks the message. On failure the form
+        ' stays open, and the logoff and rename above stay as they are.
         If bln = True Then
             MsgBox("Transfer successful!", MsgBoxStyle.Exclamation)
             Me.Close()
