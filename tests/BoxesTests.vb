@@ -3,8 +3,6 @@ Imports System.Reflection
 ' The client-PC boxes of Form1: a click on box 11 with an action radio checked (Form1.Prepayment) and
 ' the dialogs it opens (FrmSetup, frmNewSession, frmLoginLogoff, frmTransfer).
 Public Class BoxesTests
-    Private DialogError As Exception
-    Private Watch As Windows.Forms.Timer
 
     ' A fresh database with the two prepaid products the settings form would save, an open shift and
     ' Form1 shown with the action radio checked.
@@ -24,32 +22,10 @@ Public Class BoxesTests
         Return f
     End Function
 
-    ' Acts on the dialog of type T once the box click has opened it (ShowDialog), then lets the click
-    ' finish; an exception inside is kept and thrown by Clicked, which also stops the watch.
-    Private Sub WhenShown(Of T As Form)(ByVal act As Action(Of T))
-        DialogError = Nothing
-        Dim tm As New Windows.Forms.Timer With {.Interval = 50}
-        Watch = tm
-        AddHandler tm.Tick, Sub()
-                                Dim d = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
-                                If d Is Nothing Then Return
-                                tm.Stop()
-                                Try
-                                    act(d)
-                                Catch ex As Exception
-                                    DialogError = ex
-                                Finally
-                                    If d.Visible Then d.Close()
-                                End Try
-                            End Sub
-        tm.Start()
-    End Sub
-
+    ' Clicks the box; a dialog it opens is acted on by WhenShown, and what that threw is thrown here.
     Private Sub Clicked(ByVal f As Form1, ByVal box As Button)
         Click(f, box)
-        If Watch IsNot Nothing Then Watch.Stop()
-        Watch = Nothing
-        If DialogError IsNot Nothing Then Throw DialogError
+        Checked()
     End Sub
 
     Private Function Session(ByVal pswd As Integer) As DataRow

@@ -32,25 +32,13 @@ Public Class ContractsTests
     ' runs act on the dialog, closes it if still open, and fails unless the dialog was shown as
     ' expected (shown False: a dialog that opens anyway is closed and fails the test).
     Private Sub ClickWithDialog(Of T As Form)(ByVal b As Button, ByVal act As Action(Of T), Optional ByVal shown As Boolean = True)
-        Dim failure As Exception = Nothing, seen As Boolean = False
-        Dim tm As New Windows.Forms.Timer With {.Interval = 50}
-        AddHandler tm.Tick, Sub()
-                                Dim d = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
-                                If d Is Nothing Then Return
-                                tm.Stop()
-                                seen = True
-                                Try
-                                    If act IsNot Nothing Then act(d)
-                                Catch ex As Exception
-                                    failure = ex
-                                Finally
-                                    If d.Visible Then d.Close()
-                                End Try
-                            End Sub
-        tm.Start()
+        Dim seen As Boolean = False
+        WhenShown(Of T)(Sub(d)
+                            seen = True
+                            If act IsNot Nothing Then act(d)
+                        End Sub)
         Click(F, b)
-        tm.Stop()
-        If failure IsNot Nothing Then Throw failure
+        Checked()
         Assert.True(seen = shown, GetType(T).Name & If(shown, " was not shown", " was shown"))
     End Sub
 

@@ -4,31 +4,6 @@ Imports System.Reflection
 ' windows, employees, company details, tax invoice settings, prepaid and contract time and cost, the server
 ' password, reset passwords and the Help windows (jobs 19, 29, 30, 42-48, 50, 51).
 Public Class SalesSettingsTests
-    Private DialogError As Exception
-
-    ' Acts on the dialog of type T once a click has opened it with ShowDialog (the timer ticks inside the
-    ' dialog's own loop), then closes it; an exception inside is kept for Checked.
-    Private Sub WhenShown(Of T As Form)(ByVal act As Action(Of T))
-        Dim tm As New Windows.Forms.Timer With {.Interval = 50}
-        AddHandler tm.Tick, Sub()
-                                Dim d = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
-                                If d Is Nothing Then Return
-                                tm.Stop()
-                                Try
-                                    act(d)
-                                Catch ex As Exception
-                                    DialogError = ex
-                                Finally
-                                    If d.Visible Then d.Close()
-                                End Try
-                            End Sub
-        tm.Start()
-    End Sub
-
-    Private Sub Checked()
-        If DialogError IsNot Nothing Then Throw DialogError
-    End Sub
-
     ' Edit and delete act on the grid's current row, which is the first after each reload; the tests work on
     ' that row rather than set CurrentCell (under Mono that scrolls the grid and waits for an X event, which
     ' hangs while another thread pumps X messages).

@@ -9,6 +9,8 @@ Public Module TestSupport
     ' The answer given to a Yes/No message box.
     Public Answer As DialogResult = DialogResult.Yes
     Private Watcher As Threading.Timer
+    Private DialogError As Exception
+    Private ReadOnly Watches As New List(Of Windows.Forms.Timer)
 
     ' Deletes database.mdb so that the next connection creates it again from database.sql.
     Public Sub FreshDatabase()
@@ -42,6 +44,34 @@ Public Module TestSupport
         End Try
         Return t.Rows
     End Function
+
+    ' Acts on the dialog of type T once a click has opened it with ShowDialog (the timer ticks inside the
+    ' dialog's own loop), then closes it; an exception inside is kept and thrown by Checked.
+    Public Sub WhenShown(Of T As Form)(ByVal act As Action(Of T))
+        DialogError = Nothing
+        Dim tm As New Windows.Forms.Timer With {.Interval = 50}
+        Watches.Add(tm)
+        AddHandler tm.Tick, Sub()
+                                Dim d = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
+                                If d Is Nothing Then Return
+                                tm.Stop()
+                                Try
+                                    act(d)
+                                Catch ex As Exception
+                                    DialogError = ex
+                                Finally
+                                    If d.Visible Then d.Close()
+                                End Try
+                            End Sub
+        tm.Start()
+    End Sub
+
+    ' Stops the dialog watches and throws what a dialog's action threw.
+    Public Sub Checked()
+        Watches.ForEach(Sub(w) w.Stop())
+        Watches.Clear()
+        If DialogError IsNot Nothing Then Throw DialogError
+    End Sub
 
     ' Shows the form (as a user sees it) and clicks the button.
     Public Sub Click(ByVal f As Form, ByVal b As Button)
