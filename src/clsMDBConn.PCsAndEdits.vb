@@ -331,8 +331,6 @@ Partial Public Class clsMDBConn
                 MsgBox1 = MsgBox(ex.Message & " 200841", MsgBoxStyle.Critical)
                 StrSQLtransaction?.Rollback()
                 MyOleDbConnection1.Close()
-
-                MyOleDbConnection1.Close()
             Catch
             End Try
             Return False

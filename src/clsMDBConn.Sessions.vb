@@ -28,7 +28,6 @@ Partial Public Class clsMDBConn
             If intCount > 0 Then
                 getPSWDTimeforMostRecentUser = user.Rows(0).Item(0) & "," & CInt(user.Rows(0).Item(1)) + CInt(user.Rows(0).Item(3)) & "," & user.Rows(0).Item(2) & "," & user.Rows(0).Item(4) & "," & user.Rows(0).Item(5)
                 UsersDataAdapter.Dispose()
-                UsersDataAdapter.Dispose()
 
                 MyOleDbConnection1.Close()
 
