@@ -147,9 +147,9 @@ Partial Public Class clsMDBConn
         Dim DataSet1 As DataSet
         Dim NewrecordExists As Boolean
         Dim intCount As Integer
-        Dim pscreg2 As New OleDbConnection
+        Dim sundreyConnection As New OleDbConnection
         Try
-            pscreg2.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Password=" & Chr(34) & Chr(34) & "; User ID=Admin;Data Source=" & Application.StartupPath & _
+            sundreyConnection.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Password=" & Chr(34) & Chr(34) & "; User ID=Admin;Data Source=" & Application.StartupPath & _
                 "\sundrey.mdb;Mode=Share Deny None;Extended Properties=" & Chr(34) & Chr(34) & ";Jet OLEDB:System database=" & Chr(34) & Chr(34) & ";Jet OLEDB:Registry Path=" & Chr(34) & Chr(34) & ";Jet OLEDB:Database Password=" & Chr(34) & "YOUR_DATABASE_PASSWORD" & Chr(34) & ";Jet OLEDB:Engine Type=5;Jet OLEDB:Database Locking Mode=1;Jet OLEDB:Global Partial Bulk Ops=2;Jet OLEDB:Global Bulk Transactions=1;Jet OLEDB:New Database Password=" & Chr(34) & Chr(34) & ";Jet OLEDB:Create System Database=False;Jet OLEDB:Encrypt Database=False;Jet OLEDB:Don't Copy Locale on Compact=False;Jet OLEDB:Compact Without Replica Repair=False;Jet OLEDB:SFP=False"
 
         Catch
@@ -159,8 +159,8 @@ Partial Public Class clsMDBConn
         Try
             strSQL = "Select ttime,cost,productname,productCategory,bbytes,limitprepaidMB from tbltimeandCost where AAActive and Productcategory = 'Prepaid' order by pposition"
 
-            pscreg2.Open()
-            UsersDataAdapter = New OleDb.OleDbDataAdapter(strSQL, pscreg2)
+            sundreyConnection.Open()
+            UsersDataAdapter = New OleDb.OleDbDataAdapter(strSQL, sundreyConnection)
 
             'Create a DataSet class variable
             DataSet1 = New DataSet()
@@ -173,14 +173,14 @@ Partial Public Class clsMDBConn
 
                 UsersDataAdapter.Dispose()
 
-                pscreg2.Close()
+                sundreyConnection.Close()
 
             Else
                 getTbltimeCostPrepaidforExtendingB = user
 
                 UsersDataAdapter.Dispose()
 
-                pscreg2.Close()
+                sundreyConnection.Close()
 
             End If
 
@@ -189,7 +189,7 @@ Partial Public Class clsMDBConn
                 getTbltimeCostPrepaidforExtendingB = user
                 UsersDataAdapter.Dispose()
 
-                pscreg2.Close()
+                sundreyConnection.Close()
             Catch
                 getTbltimeCostPrepaidforExtendingB = user
             End Try
