@@ -48,7 +48,7 @@ Partial Public Class clsMDBConn
     End Function
 
     Public Function getTbltimeCost() As DataTable
-        Dim user As New DataTable
+        Dim products As New DataTable
         Dim strSQL As String
         Dim strMessage As String
         Dim UsersDataAdapter As OleDb.OleDbDataAdapter
@@ -67,16 +67,16 @@ Partial Public Class clsMDBConn
             intCount = UsersDataAdapter.Fill(DataSet1)
 
 
-            user = DataSet1.Tables(0)
+            products = DataSet1.Tables(0)
             If intCount > 0 Then
-                getTbltimeCost = user
+                getTbltimeCost = products
 
                 UsersDataAdapter.Dispose()
 
                 MyOleDbConnection1.Close()
 
             Else
-                getTbltimeCost = user
+                getTbltimeCost = products
 
                 UsersDataAdapter.Dispose()
 
@@ -85,7 +85,7 @@ Partial Public Class clsMDBConn
             End If
 
         Catch excep As Exception
-            getTbltimeCost = user
+            getTbltimeCost = products
 
             MyOleDbConnection1.Close()
 
@@ -93,7 +93,7 @@ Partial Public Class clsMDBConn
     End Function
 
     Public Function getTbltimeCostPrepaidforExtending(ByVal str_limitMB As String) As DataTable
-        Dim user As New DataTable
+        Dim products As New DataTable
         Dim strSQL As String
         Dim strMessage As String
         Dim UsersDataAdapter As OleDb.OleDbDataAdapter
@@ -112,16 +112,16 @@ Partial Public Class clsMDBConn
             intCount = UsersDataAdapter.Fill(DataSet1)
 
 
-            user = DataSet1.Tables(0)
+            products = DataSet1.Tables(0)
             If intCount > 0 Then
-                getTbltimeCostPrepaidforExtending = user
+                getTbltimeCostPrepaidforExtending = products
 
                 UsersDataAdapter.Dispose()
 
                 MyOleDbConnection1.Close()
 
             Else
-                getTbltimeCostPrepaidforExtending = user
+                getTbltimeCostPrepaidforExtending = products
 
                 UsersDataAdapter.Dispose()
 
@@ -130,7 +130,7 @@ Partial Public Class clsMDBConn
             End If
 
         Catch excep As Exception
-            getTbltimeCostPrepaidforExtending = user
+            getTbltimeCostPrepaidforExtending = products
             UsersDataAdapter?.Dispose()
 
             MyOleDbConnection1.Close()
@@ -139,7 +139,7 @@ Partial Public Class clsMDBConn
     End Function
 
     Public Function getTbltimeCostPrepaidforExtendingB() As DataTable
-        Dim user As New DataTable
+        Dim products As New DataTable
         Dim strSQL As String
         Dim strMessage As String
         Dim UsersDataAdapter As OleDb.OleDbDataAdapter
@@ -167,16 +167,16 @@ Partial Public Class clsMDBConn
             intCount = UsersDataAdapter.Fill(DataSet1)
 
 
-            user = DataSet1.Tables(0)
+            products = DataSet1.Tables(0)
             If intCount > 0 Then
-                getTbltimeCostPrepaidforExtendingB = user
+                getTbltimeCostPrepaidforExtendingB = products
 
                 UsersDataAdapter.Dispose()
 
                 sundreyConnection.Close()
 
             Else
-                getTbltimeCostPrepaidforExtendingB = user
+                getTbltimeCostPrepaidforExtendingB = products
 
                 UsersDataAdapter.Dispose()
 
@@ -186,12 +186,12 @@ Partial Public Class clsMDBConn
 
         Catch excep As Exception
             Try
-                getTbltimeCostPrepaidforExtendingB = user
+                getTbltimeCostPrepaidforExtendingB = products
                 UsersDataAdapter.Dispose()
 
                 sundreyConnection.Close()
             Catch
-                getTbltimeCostPrepaidforExtendingB = user
+                getTbltimeCostPrepaidforExtendingB = products
             End Try
 
         End Try
@@ -199,7 +199,7 @@ Partial Public Class clsMDBConn
 
 
     Public Function getTbltimeCostContract() As DataTable
-        Dim user As New DataTable
+        Dim products As New DataTable
         Dim strSQL As String
         Dim strMessage As String
         Dim UsersDataAdapter As OleDb.OleDbDataAdapter
@@ -218,16 +218,16 @@ Partial Public Class clsMDBConn
             intCount = UsersDataAdapter.Fill(DataSet1)
 
 
-            user = DataSet1.Tables(0)
+            products = DataSet1.Tables(0)
             If intCount > 0 Then
-                getTbltimeCostContract = user
+                getTbltimeCostContract = products
 
                 UsersDataAdapter.Dispose()
 
                 MyOleDbConnection1.Close()
 
             Else
-                getTbltimeCostContract = user
+                getTbltimeCostContract = products
 
                 UsersDataAdapter.Dispose()
 
@@ -236,7 +236,7 @@ Partial Public Class clsMDBConn
             End If
 
         Catch excep As Exception
-            getTbltimeCostContract = user
+            getTbltimeCostContract = products
             UsersDataAdapter?.Dispose()
 
             MyOleDbConnection1.Close()
@@ -244,7 +244,7 @@ Partial Public Class clsMDBConn
         End Try
     End Function
     Public Function getPCs() As DataTable
-        Dim user As New DataTable
+        Dim pcs As New DataTable
         Dim strSQL As String
         Dim strMessage As String
         Dim UsersDataAdapter As OleDb.OleDbDataAdapter
@@ -263,16 +263,16 @@ Partial Public Class clsMDBConn
             intCount = UsersDataAdapter.Fill(DataSet1)
 
 
-            user = DataSet1.Tables(0)
+            pcs = DataSet1.Tables(0)
             If intCount > 0 Then
-                getPCs = user
+                getPCs = pcs
 
                 UsersDataAdapter.Dispose()
 
                 MyOleDbConnection1.Close()
 
             Else
-                getPCs = user
+                getPCs = pcs
 
                 UsersDataAdapter.Dispose()
 
@@ -281,7 +281,7 @@ Partial Public Class clsMDBConn
             End If
 
         Catch excep As Exception
-            getPCs = user
+            getPCs = pcs
             UsersDataAdapter?.Dispose()
 
 
@@ -791,7 +791,7 @@ Partial Public Class clsMDBConn
         End Try
     End Function
     Public Function CheckIFPCISBusyinTblPCs(ByVal strPCName As String) As Integer
-        Dim user As New DataTable
+        Dim pcs As New DataTable
         Dim strSQL As String
         Dim strMessage As String
         Dim UsersDataAdapter As OleDb.OleDbDataAdapter
@@ -813,12 +813,12 @@ Partial Public Class clsMDBConn
             UsersDataAdapter.Dispose()
 
 
-            user = DataSet1.Tables(0)
+            pcs = DataSet1.Tables(0)
             If intCount > 0 Then
 
-                If user.Rows(0).Item(0) = True Then
+                If pcs.Rows(0).Item(0) = True Then
                     CheckIFPCISBusyinTblPCs = 1
-                ElseIf user.Rows(0).Item(0) = False Then
+                ElseIf pcs.Rows(0).Item(0) = False Then
                     CheckIFPCISBusyinTblPCs = 0
                 End If
                 UsersDataAdapter.Dispose()
