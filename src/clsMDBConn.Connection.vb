@@ -8,7 +8,7 @@ Partial Public Class clsMDBConn
     Public Function getHighestIDinTblSales() As Integer
 
         Dim adapter As OleDbDataAdapter
-        Dim BalanceFromDB As System.Data.DataSet
+        Dim ds As System.Data.DataSet
         Dim table As New System.Data.DataTable
         Dim Rnd As New Random
         Dim strSQL As String
@@ -22,13 +22,13 @@ Partial Public Class clsMDBConn
 
             MyOleDbConnection1.Open()
             adapter = New OleDbDataAdapter(strSQL, MyOleDbConnection1)
-            BalanceFromDB = New DataSet
-            BalanceFromDB.Dispose()
-            Dim SuccessOrNot As Integer = adapter.Fill(BalanceFromDB)
+            ds = New DataSet
+            ds.Dispose()
+            Dim rowscount As Integer = adapter.Fill(ds)
             adapter.Dispose()
-            table = BalanceFromDB.Tables(0)
+            table = ds.Tables(0)
             ' An empty table returns 0, which is also what any error returns.
-            If SuccessOrNot > 0 Then
+            If rowscount > 0 Then
 
                 returnValue = table.Rows(0).Item(0) 'value stored in database
 
@@ -320,11 +320,11 @@ Partial Public Class clsMDBConn
     Public Function TransferRecordToHighestID(ByVal strPSWD As String, ByVal strToPCName As String, ByVal int_LimitMB As Integer) As Boolean
 
         Dim adapter As OleDbDataAdapter
-        Dim BalanceFromDB As System.Data.DataSet
+        Dim ds As System.Data.DataSet
         Dim table As New System.Data.DataTable
         Dim Rnd As New Random
         Dim StrSQl As String
-        Dim rowsModified As Integer
+        Dim rowsFound As Integer
 
         ' Column order here fixes the Item() indexes read below: 1 logontime, 2 Addtime, 3
         ' duration, 7 Employee, 8 blackprint, 9 colorprint, 10 MBuploads, 11 MBDownloads, 12
@@ -336,10 +336,10 @@ Partial Public Class clsMDBConn
             MyOleDbConnection1.Open()
             adapter = New OleDbDataAdapter(StrSQl, MyOleDbConnection1)
             adapter.SelectCommand.Parameters.AddWithValue("@ppassword", If(strPSWD, ""))
-            BalanceFromDB = New DataSet
-            rowsModified = adapter.Fill(BalanceFromDB, "YYY")
+            ds = New DataSet
+            rowsFound = adapter.Fill(ds, "YYY")
             adapter.Dispose()
-            table = BalanceFromDB.Tables(0)
+            table = ds.Tables(0)
             ' The delete and the insert share one transaction, so a failure between them rolls back
             ' and the session row is not lost. A failure in Open or Fill closes the connection and
             ' returns False too.
@@ -347,7 +347,7 @@ Partial Public Class clsMDBConn
             Dim myCmd As New OleDbCommand
             myCmd.Transaction = transaction
 
-            If rowsModified > 0 Then
+            If rowsFound > 0 Then
                 Dim strSqlDelete As String
                 strSqlDelete = "Delete from tblTemp where ppassword = ?"
 

@@ -13,7 +13,7 @@ Partial Public Class clsMDBConn
         Dim ds_1 As System.Data.DataSet
         Dim rnd1 As System.Random = New Random()
         Dim datatable As New System.Data.DataTable
-        Dim random_adapter_count As Integer
+        Dim rowscount As Integer
         Dim str_random_adap As String
         Try
             Dim str_Command As String = "Select PCName from tblPCs where PCName = ?"
@@ -25,10 +25,10 @@ Partial Public Class clsMDBConn
             oledba.SelectCommand.Parameters.AddWithValue("?", If(str_PCName, ""))
             ds_1 = New DataSet()
             ds_1.Dispose()
-            random_adapter_count = oledba.Fill(ds_1)
+            rowscount = oledba.Fill(ds_1)
             oledba.Dispose()
             datatable = ds_1.Tables(0)
-            If random_adapter_count > 0 Then
+            If rowscount > 0 Then
                 checkifPCExistsInTblPCS = True
                 oledba.Dispose()
                 MyOleDbConnection1.Close()
@@ -57,7 +57,7 @@ Partial Public Class clsMDBConn
         Dim oledba As OleDbDataAdapter
         Dim ds_1 As System.Data.DataSet
         Dim datatable As New System.Data.DataTable
-        Dim random_adapter_count As Integer
+        Dim rowscount As Integer
         Try
             Dim str_HourlyFillRate As Double
             Dim blnValueFound As Boolean = False
@@ -67,10 +67,10 @@ Partial Public Class clsMDBConn
             oledba = New OleDbDataAdapter(strGetmbbalance, MyOleDbConnection1)
             oledba.SelectCommand.Parameters.AddWithValue("?", CLng(strID))
             ds_1 = New DataSet()
-            random_adapter_count = oledba.Fill(ds_1)
+            rowscount = oledba.Fill(ds_1)
 
             datatable = ds_1.Tables(0)
-            If random_adapter_count > 0 Then
+            If rowscount > 0 Then
                 gettblContractmbbalance = datatable
                 oledba.Dispose()
                 MyOleDbConnection1.Close()

@@ -182,7 +182,7 @@ Partial Public Class clsMDBConn
         Dim reader As OleDbDataReader = Nothing
         Dim Transaction1 As OleDbTransaction = Nothing
         Dim strSQL1, strsql2, strsql3, strsql4, strsql5 As String
-        Dim strDaysLeft As String
+        Dim strBalanceChange As String
         Dim ii As Integer
 
         MyOleDbConnection1.Open()
@@ -219,9 +219,9 @@ Partial Public Class clsMDBConn
                     End If
 
                     ' Records old and new balances, e.g. "01:00:00->00:00:00; 5.0 MB->0.0 MB".
-                    strDaysLeft = "; " & objGeneral.hhmmssConverter(CType(dt3.Rows(ii).Item(0), Integer)) & "->00:00:00" & "; " & dt3.Rows(ii).Item(1) & "->0.0 MB " & "; " & strBandwidthLimit
+                    strBalanceChange = "; " & objGeneral.hhmmssConverter(CType(dt3.Rows(ii).Item(0), Integer)) & "->00:00:00" & "; " & dt3.Rows(ii).Item(1) & "->0.0 MB " & "; " & strBandwidthLimit
 
-                    strsql3 = "Username: " & dt3.Rows(ii).Item(2) & strDaysLeft & "; First name: " & dt3.Rows(ii).Item(3) & "; Last name: " & dt3.Rows(ii).Item(4) & "; FurtherID: " & dt3.Rows(ii).Item(5) & "; Staff member: " & g_str_employee
+                    strsql3 = "Username: " & dt3.Rows(ii).Item(2) & strBalanceChange & "; First name: " & dt3.Rows(ii).Item(3) & "; Last name: " & dt3.Rows(ii).Item(4) & "; FurtherID: " & dt3.Rows(ii).Item(5) & "; Staff member: " & g_str_employee
 
                     Dim p_strContractModificationsaction As String = "'Contract reset - All customers for (time/MB)',?," & int_ShiftID
                     strSQL1 = "Insert into tblContractsModifications (ActionName,ActionRecord,ShiftID) " & _

@@ -289,7 +289,7 @@ Partial Public Class clsMDBConn
         Dim mydt As New DataTable
         Dim MSgBox1 As MsgBoxResult
         MyOleDbConnection1.Open()
-        Dim StrSQLtransaction As System.Data.OleDb.OleDbTransaction
+        Dim myTrans As System.Data.OleDb.OleDbTransaction
 
         Try
             Dim strSELECTSQLCommand, strcombinedID, strINSERTSQLCommand, strDeleteSQLCommand As String
@@ -307,8 +307,8 @@ Partial Public Class clsMDBConn
             strcombinedID = "Username: " & strUsername & "; First name: " & mydt.Rows(0).Item(2) & "; Last name: " & mydt.Rows(0).Item(3) & "; FurtherID: " & mydt.Rows(0).Item(4) & "; Time left: " & ClsGen.hhmmssConverter(CInt(mydt.Rows(0).Item(0))) & "; Bandwidth left: " & mydt.Rows(0).Item(1) & "; Staff member: " & g_str_employee & "; Email: " & mydt.Rows(0).Item(5) & "; Phone no: " & mydt.Rows(0).Item(6) & "; Address: " & mydt.Rows(0).Item(7)
             strtransaction = "'Contract Deleted',?," & int_ShiftID
 
-            StrSQLtransaction = MyOleDbConnection1.BeginTransaction
-            MyOleDbCommand.Transaction = StrSQLtransaction
+            myTrans = MyOleDbConnection1.BeginTransaction
+            MyOleDbCommand.Transaction = myTrans
 
             strINSERTSQLCommand = "Insert into tblContractsModifications (ActionName,ActionRecord,ShiftID) VALUES (" & strtransaction & ")"
             MyOleDbCommand.CommandText = strINSERTSQLCommand
@@ -322,14 +322,14 @@ Partial Public Class clsMDBConn
             MyOleDbCommand.Parameters.AddWithValue("?", If(strUsername, ""))
             MyOleDbCommand.Connection = MyOleDbConnection1
             MyOleDbCommand.ExecuteNonQuery()
-            StrSQLtransaction.Commit()
+            myTrans.Commit()
 
             MyOleDbConnection1.Close()
             Return True
         Catch ex As Exception
             Try
                 MsgBox1 = MsgBox(ex.Message & " 200841", MsgBoxStyle.Critical)
-                StrSQLtransaction?.Rollback()
+                myTrans?.Rollback()
                 MyOleDbConnection1.Close()
             Catch
             End Try
@@ -382,7 +382,7 @@ Partial Public Class clsMDBConn
 
     Public Function EditContracts(ByVal strFirstname As String, ByVal strLastname As String, ByVal strNewUsername As String, ByVal strFurtherID As String, ByVal str_Active As String, ByVal str_ID As String, ByVal str_employee As String, ByVal str_PSWD As String, ByVal str_limitBNDWTH As String, ByVal strOldUsername As String, ByVal str_Email As String, ByVal str_PhoneNo As String, ByVal str_Address As String) As Boolean
         Dim MyOleDbCommand As New OleDb.OleDbCommand
-        Dim StrSQLtransaction As System.Data.OleDb.OleDbTransaction
+        Dim myTrans As System.Data.OleDb.OleDbTransaction
         Dim MyOleDbDataAdapter As OleDb.OleDbDataAdapter
         Dim myds As DataSet
         Dim mydt As New DataTable
@@ -446,8 +446,8 @@ Partial Public Class clsMDBConn
                 End If
             End If
 
-            StrSQLtransaction = MyOleDbConnection1.BeginTransaction
-            MyOleDbCommand.Transaction = StrSQLtransaction
+            myTrans = MyOleDbConnection1.BeginTransaction
+            MyOleDbCommand.Transaction = myTrans
 
             Dim strcombinedID As String = "First name: " & mydt.Rows(0).Item(0) & "->" & strFirstname & "; Last name: " & mydt.Rows(0).Item(1) & "->" & strLastname & "; Username: " & strOldUsername & "->" & strNewUsername & "; FurtherID: " & mydt.Rows(0).Item(3) & "->" & strFurtherID & "; Active: " & oldactive & "->" & strnewactive & "; Employee: " & mydt.Rows(0).Item(5) & "->" & str_employee & "; Limit bandwidth: " & oldLimitbndwth & "->" & strnewLimitbndwth & "; Email: " & mydt.Rows(0).Item(7) & "->" & str_Email & "; Phone no: " & mydt.Rows(0).Item(8) & "->" & str_PhoneNo & "; Address: " & mydt.Rows(0).Item(9) & "->" & str_Address & ";"
             Dim strtransaction As String = "'Contract Edit',?," & int_ShiftID
@@ -475,12 +475,12 @@ Partial Public Class clsMDBConn
             MyOleDbCommand.Parameters.AddWithValue("?", CInt(str_ID))
             MyOleDbCommand.Connection = MyOleDbConnection1
             MyOleDbCommand.ExecuteNonQuery()
-            StrSQLtransaction.Commit()
+            myTrans.Commit()
             MyOleDbCommand.Dispose()
             MyOleDbConnection1.Close()
             Return True
         Catch ex As Exception
-            StrSQLtransaction?.Rollback()
+            myTrans?.Rollback()
             MyOleDbConnection1.Close()
             MsgBox(ex.Message & " 7", MsgBoxStyle.Critical)
             MyOleDbConnection1.Close()
