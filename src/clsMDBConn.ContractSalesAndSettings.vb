@@ -3,11 +3,11 @@ Imports System.Data.OleDb
 Partial Public Class clsMDBConn
 
     ''' <summary>
-    ''' Bandwidth arrives as MB and is stored as bytes (1 MB = 1,000,000 bytes). int_MBBought is
+    ''' Bandwidth arrives as MB and is stored as bytes (1 MB = 1,000,000 bytes). dbl_MBBought is
     ''' expected negative for a removal: the log negates it, so -50 turns into "Bandwidth Removed:
     ''' 50 MB" and AddBytes drops by 50,000,000.
     ''' </summary>
-    Public Function RemoveMB(ByVal int_ContractID As Integer, ByVal str_productCat As String, ByVal dbl_Cost As Double, ByVal int_SecondsBought As Integer, ByVal int_SecondsBalance As Integer, ByVal str_Employee As String, ByVal strUsername As String, ByVal int_MBBought As Double, ByVal int_MBBalance As Double) As Boolean
+    Public Function RemoveMB(ByVal int_ContractID As Integer, ByVal str_productCat As String, ByVal dbl_Cost As Double, ByVal int_SecondsBought As Integer, ByVal int_SecondsBalance As Integer, ByVal str_Employee As String, ByVal strUsername As String, ByVal dbl_MBBought As Double, ByVal dbl_MBBalance As Double) As Boolean
         Dim cmd1 As New OleDbCommand
         Dim General As New ClsGeneral
 
@@ -22,16 +22,16 @@ Partial Public Class clsMDBConn
         cmd1.Transaction = Transaction1
 
         'Bandwidth was added so we multiply by 1milion
-        int_MBBalance = int_MBBalance * 1000000
+        dbl_MBBalance = dbl_MBBalance * 1000000
         ' Example: 2.5 MB becomes 2,500,000 bytes. From here on both values are in bytes, and the
         ' log text divides them back.
-        int_MBBought = int_MBBought * 1000000
+        dbl_MBBought = dbl_MBBought * 1000000
 
         Try
             'update the datases
             Dim strSQL1 As String = "Update tblContractNames set " & _
                                     "AddSeconds = AddSeconds + " & int_SecondsBought & ", " & _
-                                    "AddBytes = AddBytes + " & int_MBBought & _
+                                    "AddBytes = AddBytes + " & dbl_MBBought & _
                                     " where ID = " & int_ContractID
 
             Dim strSQL2 As String = "Insert into tblSales " & _
@@ -39,9 +39,9 @@ Partial Public Class clsMDBConn
                                       "VALUES (?,?,?,?,?,?,?)"
             Dim strSQL3 As String = "Insert into tblContractPayments " & _
                                                     "(ContractID,SecondsBought,SecondsBalance,Amount,ShiftID,employee,MBbought,MBbalance) " & _
-                                                    "VALUES (" & int_ContractID & "," & int_SecondsBought & "," & int_SecondsBalance & "," & Str(dbl_Cost) & "," & int_ShiftID & ",?," & int_MBBought & "," & int_MBBalance & "" & ")"
+                                                    "VALUES (" & int_ContractID & "," & int_SecondsBought & "," & int_SecondsBalance & "," & Str(dbl_Cost) & "," & int_ShiftID & ",?," & dbl_MBBought & "," & dbl_MBBalance & "" & ")"
 
-            Dim str_contractModificationsAction As String = "Username: " & strUsername & "; Bandwidth Removed: " & CType(-int_MBBought / 1000000, String) & " MB; Bandwidth Balance after removal: " & CType(int_MBBalance / 1000000, String) & " MB; Employee: " & str_Employee
+            Dim str_contractModificationsAction As String = "Username: " & strUsername & "; Bandwidth Removed: " & CType(-dbl_MBBought / 1000000, String) & " MB; Bandwidth Balance after removal: " & CType(dbl_MBBalance / 1000000, String) & " MB; Employee: " & str_Employee
             Dim strSQL4 As String = "Insert into tblContractsModifications " & _
                                      "(ActionName,ActionRecord,ShiftID) " & _
                                      "VALUES (" & "'Bandwidth Removal',?," & int_ShiftID & _
@@ -63,7 +63,7 @@ Partial Public Class clsMDBConn
             cmd1.Parameters.AddWithValue("?", General.hhmmssConverter(int_SecondsBought))
             cmd1.Parameters.AddWithValue("?", CStr(dbl_Cost))
             cmd1.Parameters.AddWithValue("?", If(str_Employee, ""))
-            cmd1.Parameters.AddWithValue("?", CStr(int_MBBought))
+            cmd1.Parameters.AddWithValue("?", CStr(dbl_MBBought))
             cmd1.ExecuteNonQuery()
 
             ' Only the employee is bound here; every other value is already written into strSQL3.
@@ -366,7 +366,7 @@ Partial Public Class clsMDBConn
     ''' Adds time and bandwidth to a contract and writes the log, sale and payment rows in one
     ''' transaction. MB inputs are converted to bytes first, as in RemoveMB.
     ''' </summary>
-    Public Function SellContract(ByVal int_ContractID As Integer, ByVal str_Productname As String, ByVal str_productCat As String, ByVal dbl_Cost As Double, ByVal int_SecondsBought As Integer, ByVal int_SecondsBalance As Integer, ByVal str_Employee As String, ByVal strUsername As String, ByVal int_MBBought As Double, ByVal int_MBBalance As Double, ByVal bl_limitbandwidth As Boolean) As Boolean
+    Public Function SellContract(ByVal int_ContractID As Integer, ByVal str_Productname As String, ByVal str_productCat As String, ByVal dbl_Cost As Double, ByVal int_SecondsBought As Integer, ByVal int_SecondsBalance As Integer, ByVal str_Employee As String, ByVal strUsername As String, ByVal dbl_MBBought As Double, ByVal dbl_MBBalance As Double, ByVal bl_limitbandwidth As Boolean) As Boolean
         Dim cmd1 As New OleDbCommand
         Dim General As New ClsGeneral
 
@@ -376,14 +376,14 @@ Partial Public Class clsMDBConn
         cmd1.Transaction = Transaction1
 
         'Bandwidth was added so we multiply by 1milion
-        int_MBBalance = int_MBBalance * 1000000
-        int_MBBought = int_MBBought * 1000000
+        dbl_MBBalance = dbl_MBBalance * 1000000
+        dbl_MBBought = dbl_MBBought * 1000000
 
         Try
             'update the datases
             Dim strSQL1 As String = "Update tblContractNames set " & _
                                     "AddSeconds = AddSeconds + " & int_SecondsBought & ", " & _
-                                    "AddBytes = AddBytes + " & int_MBBought & _
+                                    "AddBytes = AddBytes + " & dbl_MBBought & _
                                     " where ID = " & int_ContractID
 
             Dim strSQL2 As String = "Insert into tblSales " & _
@@ -391,7 +391,7 @@ Partial Public Class clsMDBConn
                                       "VALUES (?,?,?,?,?,?,?)"
             Dim strSQL3 As String = "Insert into tblContractPayments " & _
                                                     "(ContractID,SecondsBought,SecondsBalance,Amount,ShiftID,employee,MBbought,MBbalance) " & _
-                                                    "VALUES (" & int_ContractID & "," & int_SecondsBought & "," & int_SecondsBalance & "," & Str(dbl_Cost) & "," & int_ShiftID & ",?," & int_MBBought & "," & int_MBBalance & "" & ")"
+                                                    "VALUES (" & int_ContractID & "," & int_SecondsBought & "," & int_SecondsBalance & "," & Str(dbl_Cost) & "," & int_ShiftID & ",?," & dbl_MBBought & "," & dbl_MBBalance & "" & ")"
 
 
             Dim objgeneral As New ClsGeneral
@@ -402,9 +402,9 @@ Partial Public Class clsMDBConn
             If bl_limitbandwidth = True Then
                 ' Byte totals are shown back in MB with one decimal, e.g. 1,500,000 bytes reads
                 ' "1.5 MB". The amount gets the currency symbol and two decimals.
-                str_contractModificationsAction = "Username: " & strUsername & "; Product name: " & str_Productname & "; Time sold: " & strTimeSold & "; New time balance after selling: " & strTimeBalance & "; Bandwidth Sold: " & Format((int_MBBought / 1000000), "#0.0") & " MB; New bandwidth balance after selling: " & Format((int_MBBalance / 1000000), "#0.0") & " MB; Amount: " & g_str_currency & Format(dbl_Cost, "#0.00") & "; Employee: " & g_str_employee & "; Bandwidth was set as limited at time of contract sell"
+                str_contractModificationsAction = "Username: " & strUsername & "; Product name: " & str_Productname & "; Time sold: " & strTimeSold & "; New time balance after selling: " & strTimeBalance & "; Bandwidth Sold: " & Format((dbl_MBBought / 1000000), "#0.0") & " MB; New bandwidth balance after selling: " & Format((dbl_MBBalance / 1000000), "#0.0") & " MB; Amount: " & g_str_currency & Format(dbl_Cost, "#0.00") & "; Employee: " & g_str_employee & "; Bandwidth was set as limited at time of contract sell"
             Else
-                str_contractModificationsAction = "Username: " & strUsername & "; Product name: " & str_Productname & "; Time sold: " & strTimeSold & "; New time balance after selling: " & strTimeBalance & "; Bandwidth Sold: " & Format((int_MBBought / 1000000), "#0.0") & " MB; New bandwidth balance after selling: " & Format((int_MBBalance / 1000000), "#0.0") & " MB; Amount: " & g_str_currency & Format(dbl_Cost, "#0.00") & "; Employee: " & g_str_employee & "; Bandwidth was set as unlimited at time of contract sell"
+                str_contractModificationsAction = "Username: " & strUsername & "; Product name: " & str_Productname & "; Time sold: " & strTimeSold & "; New time balance after selling: " & strTimeBalance & "; Bandwidth Sold: " & Format((dbl_MBBought / 1000000), "#0.0") & " MB; New bandwidth balance after selling: " & Format((dbl_MBBalance / 1000000), "#0.0") & " MB; Amount: " & g_str_currency & Format(dbl_Cost, "#0.00") & "; Employee: " & g_str_employee & "; Bandwidth was set as unlimited at time of contract sell"
             End If
 
             Dim strSQL4 As String = "Insert into tblContractsModifications " & _
@@ -437,7 +437,7 @@ Partial Public Class clsMDBConn
             cmd1.Parameters.AddWithValue("?", General.hhmmssConverter(int_SecondsBought))
             cmd1.Parameters.AddWithValue("?", CStr(dbl_Cost))
             cmd1.Parameters.AddWithValue("?", If(str_Employee, ""))
-            cmd1.Parameters.AddWithValue("?", CStr(int_MBBought))
+            cmd1.Parameters.AddWithValue("?", CStr(dbl_MBBought))
             cmd1.ExecuteNonQuery()
 
             cmd1.CommandText = strSQL3

@@ -13,7 +13,7 @@ Partial Public Class clsMDBConn
     ''' <summary>
     ''' On any failure the error is shown in a message box and False is returned.
     ''' </summary>
-    Function SaveTaxInvoiceSettings(ByVal str_1stLine As String, ByVal str_2ndline As String, ByVal str_2ndLastLine As String, ByVal str_LastLine As String, ByVal str_TaxPCNT As Double, ByVal str_Printername As String) As Boolean
+    Function SaveTaxInvoiceSettings(ByVal str_1stLine As String, ByVal str_2ndline As String, ByVal str_2ndLastLine As String, ByVal str_LastLine As String, ByVal dbl_TaxPCNT As Double, ByVal str_Printername As String) As Boolean
         Dim bln_ToReturn As Boolean
 
         Dim MyOleDbCommand1 As New OleDbCommand()
@@ -34,7 +34,7 @@ Partial Public Class clsMDBConn
             MyOleDbCommand1.Parameters.AddWithValue("?", If(str_Printername, ""))
             ' CStr follows the current culture, so 12.5 is sent as "12,5" where the comma is the
             ' decimal separator.
-            MyOleDbCommand1.Parameters.AddWithValue("?", CStr(str_TaxPCNT))
+            MyOleDbCommand1.Parameters.AddWithValue("?", CStr(dbl_TaxPCNT))
             MyOleDbConnection1.Open()
             MyOleDbCommand1.Connection = MyOleDbConnection1
             MyOleDbCommand1.ExecuteNonQuery()

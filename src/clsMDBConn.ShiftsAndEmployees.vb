@@ -134,7 +134,7 @@ Partial Public Class clsMDBConn
         End Try
     End Function
 
-    Public Function EndShift(ByVal int_ID As String, ByVal dte_closingdate As Date, ByVal str_closedby As String) As Boolean
+    Public Function EndShift(ByVal str_ID As String, ByVal dte_closingdate As Date, ByVal str_closedby As String) As Boolean
         Dim cmd As New OleDbCommand
         Try
             Dim str_query As String
@@ -142,7 +142,7 @@ Partial Public Class clsMDBConn
 
             cmd.CommandText = str_query
             cmd.Parameters.AddWithValue("?", If(str_closedby, ""))
-            cmd.Parameters.AddWithValue("?", If(int_ID, ""))
+            cmd.Parameters.AddWithValue("?", If(str_ID, ""))
             MyOleDbConnection1.Open()
             cmd.Connection = MyOleDbConnection1
             cmd.ExecuteNonQuery()
@@ -154,7 +154,7 @@ Partial Public Class clsMDBConn
             Return False
         End Try
     End Function
-    Public Function EndShiftB(ByVal int_ID As String, ByVal dte_closingdate As Date, ByVal str_closedby As String) As Boolean
+    Public Function EndShiftB(ByVal str_ID As String, ByVal dte_closingdate As Date, ByVal str_closedby As String) As Boolean
         Dim cmd As New OleDbCommand
         Dim dt As New DataTable
         Dim str_query As String
@@ -170,7 +170,7 @@ Partial Public Class clsMDBConn
 
             cmd.CommandText = str_query
             cmd.Parameters.AddWithValue("?", If(str_closedby, ""))
-            cmd.Parameters.AddWithValue("?", If(int_ID, ""))
+            cmd.Parameters.AddWithValue("?", If(str_ID, ""))
 
             cmd.Connection = MyOleDbConnection1
             cmd.ExecuteNonQuery()
@@ -182,7 +182,7 @@ Partial Public Class clsMDBConn
 
                 cmd.CommandText = str2
                 cmd.Parameters.Clear()
-                cmd.Parameters.AddWithValue("?", If(int_ID, ""))
+                cmd.Parameters.AddWithValue("?", If(str_ID, ""))
                 cmd.Connection = MyOleDbConnection1
                 cmd.ExecuteNonQuery()
 
