@@ -6,7 +6,7 @@ Imports System.Data.DataSet
 Module ModuleConn
     Public frmLogin As New frmLogin
     Public int_portno As Integer : Public g_strtempPaswd As String : Public int_ShiftID As String : Public g_str_employee As String
-    Public str_ipno As String = System.Windows.Forms.SystemInformation.ComputerName
+    Public str_ComputerName As String = System.Windows.Forms.SystemInformation.ComputerName
     Public btn As Button : Public intShiftStatus As Integer : Public intPswd As Integer : Public int_LatestPasswd As Integer : Public str_Pricestructuretype As String : Public g_strProductname As String = "EvdaRex Prepaid 2020" : Public g_strClientOverridePSWD As String
     Public g_intRowcount As Integer : Public g_strPrinter1 As String : Public g_strPrinter2 As String : Public g_dblPrinter1Cost As Double : Public g_dblPrinter2Cost As Double
     Public g_strparameterTHREAD As String : Public g_strIpNumberTHREAD As String

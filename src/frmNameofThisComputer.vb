@@ -5,7 +5,7 @@ Public Class frmNameofThisComputer
     End Sub
 
     Private Sub frmNameofThisComputer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' str_ipno holds this machine's name; the client PCs reach the server by it.
-        txtComputerName.Text = str_ipno
+        ' str_ComputerName holds this machine's name; the client PCs reach the server by it.
+        txtComputerName.Text = str_ComputerName
     End Sub
 End Class
