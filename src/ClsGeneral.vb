@@ -9,13 +9,13 @@ Imports System.IO
 
 Public Class ClsGeneral
 
-    Function hhmmssConverter(ByVal intmillisec As Integer) As String
+    Function hhmmssConverter(ByVal intseconds As Integer) As String
 
         Dim hours1, minutes1, seconds1 As Integer
 
-        hours1 = Fix(intmillisec / 3600)
-        minutes1 = Fix((intmillisec - (hours1 * 3600)) / 60)
-        seconds1 = intmillisec - (hours1 * 3600) - (minutes1 * 60)
+        hours1 = Fix(intseconds / 3600)
+        minutes1 = Fix((intseconds - (hours1 * 3600)) / 60)
+        seconds1 = intseconds - (hours1 * 3600) - (minutes1 * 60)
         hhmmssConverter = Format(hours1, "00") & ":" & Format(minutes1, "00") & ":" & Format(seconds1, "00")
 
     End Function
