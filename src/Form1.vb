@@ -43,13 +43,11 @@ Public Class Form1
     ''' </summary>
     Sub Prepayment(ByVal str_Mybutton As String)
 
-        Dim str_Mypos As String
         Dim int_answer As Integer
         Dim obj_db As New clsMDBConn
         Dim obj_Gen As New ClsGeneral
-        str_Mypos = str_Mybutton
         Dim strMsgbox As String
-        Dim strPCname As String = obj_db.GetPCKnowingArrayPos(str_Mypos)
+        Dim strPCname As String = obj_db.GetPCKnowingArrayPos(str_Mybutton)
         Dim strCustomername As String
         Dim strMsgbox2 As String
         Dim strpswdtimeused As String = obj_db.getPSWDTimeforMostRecentUser(strPCname)
@@ -65,7 +63,7 @@ Public Class Form1
             'extend time prepayment
             Dim frm As New frmLoginLogoff
 
-            frm.setButtonNo(str_Mypos)
+            frm.setButtonNo(str_Mybutton)
             ' "-1" is the lookup result for an unknown position, and "-1,-1,-1,-1,-1" means the PC
             ' has no session record. Either one blocks extending.
             If strPCname <> "-1" AndAlso strpswdtimeused <> "-1,-1,-1,-1,-1" Then
@@ -122,8 +120,8 @@ Public Class Form1
         ElseIf RdoNewtime.Checked = True Then
             Dim frm As New frmNewSession
 
-            frm.setButtonNo(str_Mypos)
-            'str_Mypos Now has the right array position
+            frm.setButtonNo(str_Mybutton)
+            'str_Mybutton Now has the right array position
             If strPCname = "" Then
 
                 MsgBox("Prepaid: Computer name cannot be empty!", MsgBoxStyle.Critical)
@@ -205,7 +203,7 @@ Public Class Form1
                 End If
             End If
             Dim frm As New frmTransfer
-            frm.setButtonNo(str_Mypos)
+            frm.setButtonNo(str_Mybutton)
             ' The transfer form gets the same MDI caller this form holds.
             frm.myCaller = mycaller
             frm.ShowDialog()
@@ -222,7 +220,7 @@ Public Class Form1
             Dim frm As New FrmSetup
             ' Passes this form so the naming dialog can call back into it.
             frm.mycaller7 = Me
-            frm.setButtonNo(str_Mypos)
+            frm.setButtonNo(str_Mybutton)
             frm.ShowDialog()
         End If
     End Sub
@@ -299,10 +297,8 @@ Public Class Form1
     ''' Prepayment.
     ''' </summary>
     Sub Postpayment(ByVal str_Mybutton As String)
-        Dim str_Mypos As String
         Dim obj_db As New clsMDBConn
-        str_Mypos = str_Mybutton
-        Dim strPCname As String = obj_db.GetPCKnowingArrayPos(str_Mypos)
+        Dim strPCname As String = obj_db.GetPCKnowingArrayPos(str_Mybutton)
         ' Element 3 of the result is "-1" when the PC has no debtor record. The array needs at
         ' least four elements.
         Dim strarrInfo = obj_db.getlatestDebtorNameID(strPCname) 'the latest record
