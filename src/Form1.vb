@@ -51,7 +51,7 @@ Public Class Form1
         Dim strCustomername As String
         Dim strMsgbox2 As String
         Dim strpswdtimeused As String = obj_db.getPSWDTimeforMostRecentUser(strPCname)
-        Dim strpswdtimeused_weekagain As String = strpswdtimeused
+        Dim strpswdtimeused_rest As String = strpswdtimeused
         ' The session record is comma separated. Field 0 is the password, field 1 the seconds
         ' used, field 3 the bandwidth in MB, and field 4 a TRUE/FALSE flag. The record must
         ' contain a comma, or Substring(0, -1) throws before any branch runs.
@@ -69,8 +69,8 @@ Public Class Form1
             If strPCname <> "-1" AndAlso strpswdtimeused <> "-1,-1,-1,-1,-1" Then
                 ' A result of 0 means the account is still logged in, so the extend dialog opens.
                 ' Any other value offers a relogin instead.
-                Dim strloggedoff As Integer = obj_db.CheckIFAcctISLoggedOff(strPswdfromarr)
-                If strloggedoff = 0 Then
+                Dim intloggedoff As Integer = obj_db.CheckIFAcctISLoggedOff(strPswdfromarr)
+                If intloggedoff = 0 Then
                     frm.ShowDialog()
                     Exit Sub
                 Else
@@ -84,22 +84,22 @@ Public Class Form1
                         strpswdtimeused = strpswdtimeused.Substring(0, strpswdtimeused.IndexOf(",")) 'time used in seconds
                         ' These three cuts drop fields 0 to 2, leaving "12.34,TRUE" for the
                         ' example record.
-                        strpswdtimeused_weekagain = strpswdtimeused_weekagain.Substring(strpswdtimeused_weekagain.IndexOf(",") + 1)
-                        strpswdtimeused_weekagain = strpswdtimeused_weekagain.Substring(strpswdtimeused_weekagain.IndexOf(",") + 1)
-                        strpswdtimeused_weekagain = strpswdtimeused_weekagain.Substring(strpswdtimeused_weekagain.IndexOf(",") + 1)
-                        Dim strBandwidth As String = strpswdtimeused_weekagain.Substring(0, strpswdtimeused_weekagain.IndexOf(",")) 'bandwidth used
+                        strpswdtimeused_rest = strpswdtimeused_rest.Substring(strpswdtimeused_rest.IndexOf(",") + 1)
+                        strpswdtimeused_rest = strpswdtimeused_rest.Substring(strpswdtimeused_rest.IndexOf(",") + 1)
+                        strpswdtimeused_rest = strpswdtimeused_rest.Substring(strpswdtimeused_rest.IndexOf(",") + 1)
+                        Dim strBandwidth As String = strpswdtimeused_rest.Substring(0, strpswdtimeused_rest.IndexOf(",")) 'bandwidth used
                         ' With "#0.0", 12.34 becomes "12.3 MB". CDbl reads the field with the
                         ' current culture's decimal separator.
                         strBandwidth = Format(CDbl(strBandwidth), "#0.0") & " MB"
                         ' The remainder is the last field, so it holds the flag only if the record
                         ' has exactly five fields.
-                        strpswdtimeused_weekagain = strpswdtimeused_weekagain.Substring(strpswdtimeused_weekagain.IndexOf(",") + 1)
+                        strpswdtimeused_rest = strpswdtimeused_rest.Substring(strpswdtimeused_rest.IndexOf(",") + 1)
 
                         Dim obj_gen2 As New ClsGeneral
                         Dim strhhmmss As String = obj_gen2.hhmmssConverter(CInt(strpswdtimeused))
                         ' Any flag other than FALSE labels the figure "Left". The prompts further
                         ' down test for TRUE instead, so any other value shows "used" there.
-                        If UCase(strpswdtimeused_weekagain) = "FALSE" Then '5 elements in arr in lognapp table
+                        If UCase(strpswdtimeused_rest) = "FALSE" Then '5 elements in arr in lognapp table
                             ModuleConn.btn.Text = strPCname & vbLf & "Ready/" & strhhmmss & vbLf & "Used: " & strBandwidth & vbLf & "PSWD:" & strPswdfromarr
                         Else
                             ModuleConn.btn.Text = strPCname & vbLf & "Ready/" & strhhmmss & vbLf & "Left: " & strBandwidth & vbLf & "PSWD:" & strPswdfromarr
@@ -131,12 +131,12 @@ Public Class Form1
                 strpswdtimeused = strpswdtimeused.Substring(0, strpswdtimeused.IndexOf(",")) 'time used in seconds
                 Dim obj_gen2 As New ClsGeneral
                 Dim strhhmmss As String = obj_gen2.hhmmssConverter(CInt(strpswdtimeused))
-                strpswdtimeused_weekagain = strpswdtimeused_weekagain.Substring(strpswdtimeused_weekagain.IndexOf(",") + 1)
-                strpswdtimeused_weekagain = strpswdtimeused_weekagain.Substring(strpswdtimeused_weekagain.IndexOf(",") + 1)
-                strpswdtimeused_weekagain = strpswdtimeused_weekagain.Substring(strpswdtimeused_weekagain.IndexOf(",") + 1)
-                Dim strBandwidth As String = strpswdtimeused_weekagain.Substring(0, strpswdtimeused_weekagain.IndexOf(",")) 'bandwidth used
-                strpswdtimeused_weekagain = strpswdtimeused_weekagain.Substring(strpswdtimeused_weekagain.IndexOf(",") + 1)
-                If UCase(strpswdtimeused_weekagain) = "TRUE" Then
+                strpswdtimeused_rest = strpswdtimeused_rest.Substring(strpswdtimeused_rest.IndexOf(",") + 1)
+                strpswdtimeused_rest = strpswdtimeused_rest.Substring(strpswdtimeused_rest.IndexOf(",") + 1)
+                strpswdtimeused_rest = strpswdtimeused_rest.Substring(strpswdtimeused_rest.IndexOf(",") + 1)
+                Dim strBandwidth As String = strpswdtimeused_rest.Substring(0, strpswdtimeused_rest.IndexOf(",")) 'bandwidth used
+                strpswdtimeused_rest = strpswdtimeused_rest.Substring(strpswdtimeused_rest.IndexOf(",") + 1)
+                If UCase(strpswdtimeused_rest) = "TRUE" Then
                     strMsgbox = "Time left: " & strhhmmss & vbLf & "Bandwidth left: " & strBandwidth & " MB" & vbLf & "Password: " & g_strtempPaswd & vbLf & "Prepaid: " & strPCname & " will be logged off before starting a new session. Proceed?"
                 Else
                     strMsgbox = "Time left: " & strhhmmss & vbLf & "Bandwidth used: " & strBandwidth & " MB" & vbLf & "Password: " & g_strtempPaswd & vbLf & "Prepaid: " & strPCname & " will be logged off before starting a new session. Proceed?"
@@ -169,23 +169,23 @@ Public Class Form1
         ElseIf RdoTransfer.Checked = True Then
             'check if pc is free
 
-            Dim strloggedoff As Integer = obj_db.CheckIFAcctISLoggedOff(strPswdfromarr)
-            Dim strloggedoff2 As Integer = obj_db.CheckIFPCISBusyinTblPCs(strPCname)
+            Dim intloggedoff As Integer = obj_db.CheckIFAcctISLoggedOff(strPswdfromarr)
+            Dim intPCbusy As Integer = obj_db.CheckIFPCISBusyinTblPCs(strPCname)
             ' The prompt is skipped only when the account is logged off and the PC is not busy in
             ' the PCs table. And evaluates both calls every time.
-            If strloggedoff = 1 And strloggedoff2 = 0 Then
+            If intloggedoff = 1 And intPCbusy = 0 Then
                 'no need to ask to log off because it is logged off
             Else
                 strpswdtimeused = strpswdtimeused.Substring(strpswdtimeused.IndexOf(",") + 1)
                 strpswdtimeused = strpswdtimeused.Substring(0, strpswdtimeused.IndexOf(",")) 'time used in seconds
                 Dim obj_gen2 As New ClsGeneral
                 Dim strhhmmss As String = obj_gen2.hhmmssConverter(CInt(strpswdtimeused))
-                strpswdtimeused_weekagain = strpswdtimeused_weekagain.Substring(strpswdtimeused_weekagain.IndexOf(",") + 1)
-                strpswdtimeused_weekagain = strpswdtimeused_weekagain.Substring(strpswdtimeused_weekagain.IndexOf(",") + 1)
-                strpswdtimeused_weekagain = strpswdtimeused_weekagain.Substring(strpswdtimeused_weekagain.IndexOf(",") + 1)
-                Dim strBandwidth As String = strpswdtimeused_weekagain.Substring(0, strpswdtimeused_weekagain.IndexOf(",")) 'bandwidth used
-                strpswdtimeused_weekagain = strpswdtimeused_weekagain.Substring(strpswdtimeused_weekagain.IndexOf(",") + 1)
-                If UCase(strpswdtimeused_weekagain) = "TRUE" Then
+                strpswdtimeused_rest = strpswdtimeused_rest.Substring(strpswdtimeused_rest.IndexOf(",") + 1)
+                strpswdtimeused_rest = strpswdtimeused_rest.Substring(strpswdtimeused_rest.IndexOf(",") + 1)
+                strpswdtimeused_rest = strpswdtimeused_rest.Substring(strpswdtimeused_rest.IndexOf(",") + 1)
+                Dim strBandwidth As String = strpswdtimeused_rest.Substring(0, strpswdtimeused_rest.IndexOf(",")) 'bandwidth used
+                strpswdtimeused_rest = strpswdtimeused_rest.Substring(strpswdtimeused_rest.IndexOf(",") + 1)
+                If UCase(strpswdtimeused_rest) = "TRUE" Then
                     strMsgbox2 = "Time left: " & strhhmmss & vbLf & "Bandwidth left: " & strBandwidth & " MB" & vbLf & "Password: " & g_strtempPaswd & vbLf & "Prepaid: " & strPCname & " will be logged off before transfer. Proceed?"
 
                 Else
@@ -197,7 +197,7 @@ Public Class Form1
                 If int_answer = MsgBoxResult.Yes Then
                     ' A No answer exits here. A Yes falls through to the transfer dialog, which
                     ' also opens when the PC was already free.
-                    Dim strResult As Integer = CInt(obj_db.Loggoffindatabase(strPswdfromarr, strPCname))
+                    Dim intResult As Integer = CInt(obj_db.Loggoffindatabase(strPswdfromarr, strPCname))
                 ElseIf int_answer = MsgBoxResult.No Then
                     Exit Sub
                 End If
@@ -391,20 +391,20 @@ Public Class Form1
     ''' The form's TransparencyKey is Black. Passing Color.Black here turns the form and panel
     ''' backgrounds see-through, while MediumSeaGreen keeps them opaque.
     ''' </summary>
-    Sub changeBackColor(ByVal strColor As Color)
-        RadioButton1.BackColor = strColor
-        RadioButton2.BackColor = strColor
-        RadioButton3.BackColor = strColor
-        RdoCharge.BackColor = strColor
-        RdoExtendtime.BackColor = strColor
-        RdoLogOff.BackColor = strColor
-        RdoNewtime.BackColor = strColor
-        RdoSetup.BackColor = strColor
-        RdoTransfer.BackColor = strColor
-        Me.lblMode.BackColor = strColor
+    Sub changeBackColor(ByVal newColor As Color)
+        RadioButton1.BackColor = newColor
+        RadioButton2.BackColor = newColor
+        RadioButton3.BackColor = newColor
+        RdoCharge.BackColor = newColor
+        RdoExtendtime.BackColor = newColor
+        RdoLogOff.BackColor = newColor
+        RdoNewtime.BackColor = newColor
+        RdoSetup.BackColor = newColor
+        RdoTransfer.BackColor = newColor
+        Me.lblMode.BackColor = newColor
 
-        Me.BackColor = strColor
-        groupbox1.BackColor = strColor
+        Me.BackColor = newColor
+        groupbox1.BackColor = newColor
     End Sub
 
     ''' <summary>
