@@ -219,7 +219,7 @@ Public Class Form1
 
             Dim frm As New FrmSetup
             ' Passes this form so the naming dialog can call back into it.
-            frm.mycaller7 = Me
+            frm.mycaller = Me
             frm.setButtonNo(str_Mybutton)
             frm.ShowDialog()
         End If

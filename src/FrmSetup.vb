@@ -5,7 +5,7 @@ Imports System.Data.OleDb
 ''' </summary>
 Public Class FrmSetup
     Dim g_StrMybutton As String
-    Public mycaller7 As Form1
+    Public mycaller As Form1
     Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
         save()
     End Sub
