@@ -74,16 +74,16 @@ Public Class frmTransfer
                     Exit Sub
                 End If
 
-                Dim objMyMsgBox As New ClsGeneral
+                Dim objGeneral As New ClsGeneral
                 Dim arrAddMB As System.Array
                 arrAddMB = mycls.getMBfromTemp(g_strtempPaswd)
 
                 If UCase(g_strLimitMB) = "TRUE" Then
                     ' The MB figure is the one read at load, e.g. 12.34 shows as "Left: 12.3 MB".
-                    myCaller.Writeonbox3(Me.CombToPCName.Text, "Ready/" & objMyMsgBox.hhmmssConverter(mycls.getAddtime(g_strtempPaswd)) & vbLf & _
+                    myCaller.Writeonbox3(Me.CombToPCName.Text, "Ready/" & objGeneral.hhmmssConverter(mycls.getAddtime(g_strtempPaswd)) & vbLf & _
                                          "Left: " & Format(g_dblMBLimit, "#0.0") & " MB", "PSWD:" & g_strtempPaswd, Color.MediumSeaGreen)
                 Else
-                    myCaller.Writeonbox3(Me.CombToPCName.Text, "Ready/" & objMyMsgBox.hhmmssConverter(mycls.getAddtime(g_strtempPaswd)) & vbLf & _
+                    myCaller.Writeonbox3(Me.CombToPCName.Text, "Ready/" & objGeneral.hhmmssConverter(mycls.getAddtime(g_strtempPaswd)) & vbLf & _
                                          "Used: " & Format(g_dblMBLimit, "#0.0") & " MB", "PSWD:" & g_strtempPaswd, Color.MediumSeaGreen)
                 End If
 
