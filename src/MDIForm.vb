@@ -85,7 +85,7 @@ Public Class MDIForm
         Dim socket As Socket
         Dim thisThread As Thread
         Dim str_results As String
-        Dim i_product As Integer
+        Dim i_requestcode As Integer
         Dim intUsedTime As Integer
         Dim strPCName As String
         Dim intBtnCode As Integer
@@ -93,7 +93,7 @@ Public Class MDIForm
         Dim dbl_ZeroBytes As Double
         Dim rcvdPacket As String
         Dim int_charindex As Integer
-        Dim str_theOther As String
+        Dim str_endmarker As String
         Dim bln_tcppackage As Boolean = False
         Dim dbl_Bytes As Double
         Dim reader As BinaryReader
@@ -109,15 +109,15 @@ Public Class MDIForm
         Dim StartingBandwidth As String
         Dim strUsedBandwidth As String
         Dim strOldpswd_MB As String
-        Dim StartingTime_Money As String
-        Dim strOldpswd_Money As String
-        Dim struser_override As String
+        Dim strLogonRest As String
+        Dim strLogonReply As String
+        Dim strNewPswd As String
         Dim bln_PswdChangedCorrectly As Boolean
         Dim strIsUnlimitedMB As String
         Dim strCost As String
 
 
-        Dim isChecked As System.Drawing.Color
+        Dim boxColor As System.Drawing.Color
         Dim strOldPSWD As String
         Do
             Try
@@ -132,8 +132,8 @@ Public Class MDIForm
                         Exit While
                     End If
                     int_charindex = rcvdPacket.Length
-                    str_theOther = rcvdPacket.Substring(int_charindex - 4)
-                    If str_theOther = "dzin" Then
+                    str_endmarker = rcvdPacket.Substring(int_charindex - 4)
+                    If str_endmarker = "dzin" Then
                         bln_tcppackage = True
                     Else
                         bln_tcppackage = False
@@ -142,39 +142,39 @@ Public Class MDIForm
                     int_charindex = rcvdPacket.Length
                     If bln_tcppackage = True Then
                         SyncLock (thisThread)
-                            i_product = rcvdPacket.Substring(int_charindex - 2)
+                            i_requestcode = rcvdPacket.Substring(int_charindex - 2)
                             rcvdPacket = rcvdPacket.Remove(int_charindex - 2, 2)
-                            If i_product = 1 Then
+                            If i_requestcode = 1 Then
 
                                 strPSWD2 = rcvdPacket.Substring(0, rcvdPacket.IndexOf(","))
                                 strPCName = rcvdPacket.Substring(rcvdPacket.IndexOf(",") + 1)
 
-                                strOldpswd_Money = clsConn.logonn(strPSWD2, strPCName)
+                                strLogonReply = clsConn.logonn(strPSWD2, strPCName)
                                 If clsConn.checkifPCExistsInTblPCS(strPCName) = False Then
                                     writer.Write("NoPC,0")
-                                ElseIf UCase(strOldpswd_Money.Substring(0, 3)) = "YES" Then
+                                ElseIf UCase(strLogonReply.Substring(0, 3)) = "YES" Then
                                     blnAddedTime = clsConn.AddTime(strPSWD2, 0, strPCName, 0.0)
                                     clsConn.MakePCBusyB(strPCName, -1, socket.RemoteEndPoint.ToString.Substring(0, socket.RemoteEndPoint.ToString.IndexOf(":")))
-                                    StartingTime_Money = strOldpswd_Money.Substring(4)
-                                    intUsedTime = StartingTime_Money.Substring(0, StartingTime_Money.IndexOf(","))
-                                    StartingTime_Money = StartingTime_Money.Substring(StartingTime_Money.IndexOf(",") + 1)
-                                    strPricePerMinute = StartingTime_Money.Substring(0, StartingTime_Money.IndexOf(","))
-                                    StartingTime_Money = StartingTime_Money.Substring(StartingTime_Money.IndexOf(",") + 1)
-                                    strPricePerMB = StartingTime_Money.Substring(0, StartingTime_Money.IndexOf(","))
-                                    StartingTime_Money = StartingTime_Money.Substring(StartingTime_Money.IndexOf(",") + 1)
-                                    strAllowDownload = StartingTime_Money.Substring(0, StartingTime_Money.IndexOf(","))
-                                    StartingTime_Money = StartingTime_Money.Substring(StartingTime_Money.IndexOf(",") + 1)
-                                    strUsedBandwidth = StartingTime_Money.Substring(0, StartingTime_Money.IndexOf(","))
-                                    StartingTime_Money = StartingTime_Money.Substring(StartingTime_Money.IndexOf(",") + 1)
-                                    strIsUnlimitedMB = StartingTime_Money.Substring(0, StartingTime_Money.IndexOf(","))
-                                    StartingTime_Money = StartingTime_Money.Substring(StartingTime_Money.IndexOf(",") + 1)
-                                    StartingBandwidth = StartingTime_Money.Substring(0, StartingTime_Money.IndexOf(","))
-                                    StartingTime_Money = StartingTime_Money.Substring(StartingTime_Money.IndexOf(",") + 1)
-                                    strCost = StartingTime_Money.Substring(0, StartingTime_Money.IndexOf(","))
-                                    StartingTime_Money = StartingTime_Money.Substring(StartingTime_Money.IndexOf(",") + 1)
-                                    BytesSold = StartingTime_Money
-                                    StartingTime_Money = strOldpswd_Money.Substring(4)
-                                    strTimeInSeconds = StartingTime_Money.Substring(0, StartingTime_Money.IndexOf(","))
+                                    strLogonRest = strLogonReply.Substring(4)
+                                    intUsedTime = strLogonRest.Substring(0, strLogonRest.IndexOf(","))
+                                    strLogonRest = strLogonRest.Substring(strLogonRest.IndexOf(",") + 1)
+                                    strPricePerMinute = strLogonRest.Substring(0, strLogonRest.IndexOf(","))
+                                    strLogonRest = strLogonRest.Substring(strLogonRest.IndexOf(",") + 1)
+                                    strPricePerMB = strLogonRest.Substring(0, strLogonRest.IndexOf(","))
+                                    strLogonRest = strLogonRest.Substring(strLogonRest.IndexOf(",") + 1)
+                                    strAllowDownload = strLogonRest.Substring(0, strLogonRest.IndexOf(","))
+                                    strLogonRest = strLogonRest.Substring(strLogonRest.IndexOf(",") + 1)
+                                    strUsedBandwidth = strLogonRest.Substring(0, strLogonRest.IndexOf(","))
+                                    strLogonRest = strLogonRest.Substring(strLogonRest.IndexOf(",") + 1)
+                                    strIsUnlimitedMB = strLogonRest.Substring(0, strLogonRest.IndexOf(","))
+                                    strLogonRest = strLogonRest.Substring(strLogonRest.IndexOf(",") + 1)
+                                    StartingBandwidth = strLogonRest.Substring(0, strLogonRest.IndexOf(","))
+                                    strLogonRest = strLogonRest.Substring(strLogonRest.IndexOf(",") + 1)
+                                    strCost = strLogonRest.Substring(0, strLogonRest.IndexOf(","))
+                                    strLogonRest = strLogonRest.Substring(strLogonRest.IndexOf(",") + 1)
+                                    BytesSold = strLogonRest
+                                    strLogonRest = strLogonReply.Substring(4)
+                                    strTimeInSeconds = strLogonRest.Substring(0, strLogonRest.IndexOf(","))
                                     clsConn.UploadtimeInTemp(strPSWD2, intUsedTime, strPCName, strPricePerMinute, strPricePerMB, strAllowDownload, strUsedBandwidth, strIsUnlimitedMB, BytesSold, strCost)
                                     If UCase(strIsUnlimitedMB) = "TRUE" Then
                                         WriteonboxOLD(strPCName, intUsedTime, "PSWD:" & strPSWD2, Color.SteelBlue, "Left:" & Format((CDbl(StartingBandwidth) + CDbl(BytesSold)) / 1000000, "#0.0") & " MB")
@@ -183,13 +183,13 @@ Public Class MDIForm
                                     End If
                                 End If
                                 If blnAddedTime = True Then
-                                    writer.Write(strOldpswd_Money)
+                                    writer.Write(strLogonReply)
                                 Else
                                     writer.Write("No,0")
                                 End If
                                 Exit While
                             End If
-                            If i_product = 2 Then
+                            If i_requestcode = 2 Then
                                 strPSWD2 = rcvdPacket.Substring(0, rcvdPacket.IndexOf(","))
                                 rcvdPacket = rcvdPacket.Substring(rcvdPacket.IndexOf(",") + 1)
                                 strPCName = rcvdPacket.Substring(0, rcvdPacket.IndexOf(","))
@@ -210,10 +210,10 @@ Public Class MDIForm
                                 rcvdPacket = rcvdPacket.Substring(rcvdPacket.IndexOf(",") + 1)
                                 strCost = rcvdPacket
                                 clsConn.UploadtimeInTemp(strPSWD2, intUsedTime, strPCName, strPricePerMinute, strPricePerMB, strAllowDownload, strUsedBandwidth, strIsUnlimitedMB, StartingBandwidth, strCost)
-                                isChecked = CheckboxColor(strPCName)
-                                If isChecked.GetHashCode <> Color.MediumSeaGreen.GetHashCode Then
-                                    isChecked = CheckboxColor(strPCName)
-                                    If isChecked.GetHashCode <> Color.DarkBlue.GetHashCode Then
+                                boxColor = CheckboxColor(strPCName)
+                                If boxColor.GetHashCode <> Color.MediumSeaGreen.GetHashCode Then
+                                    boxColor = CheckboxColor(strPCName)
+                                    If boxColor.GetHashCode <> Color.DarkBlue.GetHashCode Then
                                         If UCase(strIsUnlimitedMB) = "TRUE" Then
                                             WriteonboxOLD(strPCName, intUsedTime, "PSWD:" & strPSWD2, Color.SteelBlue, "Left:" & Format((CDbl(StartingBandwidth) + CDbl(BytesSold)) / 1000000, "#0.0") & " MB")
                                         Else
@@ -242,7 +242,7 @@ Public Class MDIForm
                             End If
 
 
-                            If i_product = 3 Then
+                            If i_requestcode = 3 Then
                                 strPCName = rcvdPacket.Substring(0, rcvdPacket.IndexOf(","))
                                 rcvdPacket = rcvdPacket.Substring(rcvdPacket.IndexOf(",") + 1)
                                 strPSWD2 = rcvdPacket.Substring(0, rcvdPacket.IndexOf(","))
@@ -252,7 +252,7 @@ Public Class MDIForm
                             End If
 
 
-                            If i_product = 4 Then
+                            If i_requestcode = 4 Then
                                 strPSWD2 = rcvdPacket.Substring(0, rcvdPacket.IndexOf(","))
                                 rcvdPacket = rcvdPacket.Substring(rcvdPacket.IndexOf(",") + 1)
                                 strPCName = rcvdPacket.Substring(0, rcvdPacket.IndexOf(","))
@@ -275,13 +275,13 @@ Public Class MDIForm
                                 clsConn.UploadtimeInTemp(strPSWD2, intUsedTime, strPCName, strPricePerMinute, strPricePerMB, strAllowDownload, strUsedBandwidth, strIsUnlimitedMB, StartingBandwidth, strCost)
                                 clsConn.MakePCBusy(strPCName, 0)
                                 clsConn.Loggoffindatabase(strPSWD2, strPCName)
-                                isChecked = CheckboxColor(strPCName)
+                                boxColor = CheckboxColor(strPCName)
 
-                                If isChecked.GetHashCode = Color.MediumSeaGreen.GetHashCode Then
+                                If boxColor.GetHashCode = Color.MediumSeaGreen.GetHashCode Then
                                     Exit While
                                 End If
-                                isChecked = CheckboxColor(strPCName)
-                                If isChecked.GetHashCode <> Color.DarkBlue.GetHashCode Then
+                                boxColor = CheckboxColor(strPCName)
+                                If boxColor.GetHashCode <> Color.DarkBlue.GetHashCode Then
                                     If UCase(strIsUnlimitedMB) = "TRUE" Then
                                         WriteonboxOLD(strPCName, intUsedTime, "PSWD:" & strPSWD2, Color.Red, "Left:" & Format((CDbl(StartingBandwidth) + CDbl(BytesSold)) / 1000000, "#0.0") & " MB")
                                     Else
@@ -290,15 +290,15 @@ Public Class MDIForm
                                 End If
                                 Exit While
                             End If
-                            If i_product = 5 Then
+                            If i_requestcode = 5 Then
                                 writer.Write("Ver,No")
                                 Exit While
                             End If
-                            If i_product = 18 Then
+                            If i_requestcode = 18 Then
                                 writer.Write("Ver,No")
                                 Exit While
                             End If
-                            If i_product = 8 Then
+                            If i_requestcode = 8 Then
                                 strPSWD2 = rcvdPacket.Substring(0, rcvdPacket.IndexOf(","))
                                 rcvdPacket = rcvdPacket.Remove(0, rcvdPacket.IndexOf(",") + 1)
                                 strOldPSWD = rcvdPacket.Substring(0, rcvdPacket.IndexOf(","))
@@ -339,7 +339,7 @@ Public Class MDIForm
                                 Exit While
                             End If
 
-                            If i_product = 9 Then
+                            If i_requestcode = 9 Then
                                 strPSWD2 = rcvdPacket.Substring(0, rcvdPacket.IndexOf(","))
                                 rcvdPacket = rcvdPacket.Substring(rcvdPacket.IndexOf(",") + 1)
                                 strPCName = rcvdPacket.Substring(0, rcvdPacket.IndexOf(","))
@@ -389,7 +389,7 @@ Public Class MDIForm
                                 End If
                                 Exit While
                             End If
-                            If i_product = 10 Then
+                            If i_requestcode = 10 Then
                                 strPCName = rcvdPacket.Substring(0, rcvdPacket.IndexOf(","))
                                 rcvdPacket = rcvdPacket.Substring(rcvdPacket.IndexOf(",") + 1)
                                 strPSWD2 = rcvdPacket.Substring(0, rcvdPacket.IndexOf(","))
@@ -403,7 +403,7 @@ Public Class MDIForm
                                 End If
                                 Exit While
                             End If
-                            If i_product = 11 Then
+                            If i_requestcode = 11 Then
                                 strPCName = rcvdPacket.Substring(0, rcvdPacket.IndexOf(","))
                                 rcvdPacket = rcvdPacket.Remove(0, rcvdPacket.IndexOf(",") + 1)
                                 strPSWD2 = rcvdPacket.Substring(0, rcvdPacket.IndexOf(","))
@@ -440,12 +440,12 @@ Public Class MDIForm
 
                                 Exit While
                             End If
-                            If i_product = 12 Then
+                            If i_requestcode = 12 Then
                                 strPSWD2 = rcvdPacket.Substring(0, rcvdPacket.IndexOf(","))
                                 rcvdPacket = rcvdPacket.Remove(0, rcvdPacket.IndexOf(",") + 1)
 
                                 strOldpswd_MB = rcvdPacket.Substring(0, rcvdPacket.IndexOf(","))
-                                struser_override = rcvdPacket.Substring(rcvdPacket.IndexOf(",") + 1)
+                                strNewPswd = rcvdPacket.Substring(rcvdPacket.IndexOf(",") + 1)
                                 bln_PswdChangedCorrectly = clsConn.CheckifUsernameexists(strPSWD2)
                                 If bln_PswdChangedCorrectly = False Then
                                     writer.Write("2" & ",")
@@ -456,7 +456,7 @@ Public Class MDIForm
                                     writer.Write("3" & ",")
                                     Exit While
                                 End If
-                                bln_PswdChangedCorrectly = clsConn.ChangePswd(strPSWD2, struser_override)
+                                bln_PswdChangedCorrectly = clsConn.ChangePswd(strPSWD2, strNewPswd)
                                 If bln_PswdChangedCorrectly = True Then
                                     writer.Write("1" & ",")
                                     Exit While
