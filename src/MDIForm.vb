@@ -586,7 +586,7 @@ Public Class MDIForm
                 Case "btn11"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn11.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CDbl(dbl_Cost), "#0.00") & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & "/R " & Format(CDbl(dbl_MBCost), "#0.00") & Chr(10) & "Total: R " & Format(CDbl(dbl_Cost + dbl_MBCost), "#0.00") & Chr(10) & strType
+                            frm1.btn11.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & "/R " & Format(dbl_MBCost, "#0.00") & Chr(10) & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & Chr(10) & strType
                         Else
                             frm1.btn11.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & Chr(10) & strType
                         End If
@@ -602,7 +602,7 @@ Public Class MDIForm
                 Case "btn12"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn12.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CDbl(dbl_Cost), "#0.00") & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & "/R " & Format(CDbl(dbl_MBCost), "#0.00") & Chr(10) & "Total: R " & Format(CDbl(dbl_Cost + dbl_MBCost), "#0.00") & Chr(10) & strType
+                            frm1.btn12.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & "/R " & Format(dbl_MBCost, "#0.00") & Chr(10) & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & Chr(10) & strType
                         Else
                             frm1.btn12.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & Chr(10) & strType
                         End If
@@ -617,7 +617,7 @@ Public Class MDIForm
                 Case "btn13"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn13.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CDbl(dbl_Cost), "#0.00") & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & "/R " & Format(CDbl(dbl_MBCost), "#0.00") & Chr(10) & "Total: R " & Format(CDbl(dbl_Cost + dbl_MBCost), "#0.00") & Chr(10) & strType
+                            frm1.btn13.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & "/R " & Format(dbl_MBCost, "#0.00") & Chr(10) & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & Chr(10) & strType
                         Else
                             frm1.btn13.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & Chr(10) & strType
                         End If
@@ -632,7 +632,7 @@ Public Class MDIForm
                 Case "btn14"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn14.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CDbl(dbl_Cost), "#0.00") & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & "/R " & Format(CDbl(dbl_MBCost), "#0.00") & Chr(10) & "Total: R " & Format(CDbl(dbl_Cost + dbl_MBCost), "#0.00") & Chr(10) & strType
+                            frm1.btn14.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & "/R " & Format(dbl_MBCost, "#0.00") & Chr(10) & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & Chr(10) & strType
                         Else
                             frm1.btn14.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & Chr(10) & strType
                         End If
@@ -647,7 +647,7 @@ Public Class MDIForm
                 Case "btn15"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn15.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CDbl(dbl_Cost), "#0.00") & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & "/R " & Format(CDbl(dbl_MBCost), "#0.00") & Chr(10) & "Total: R " & Format(CDbl(dbl_Cost + dbl_MBCost), "#0.00") & Chr(10) & strType
+                            frm1.btn15.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & "/R " & Format(dbl_MBCost, "#0.00") & Chr(10) & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & Chr(10) & strType
                         Else
                             frm1.btn15.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & Chr(10) & strType
                         End If
@@ -662,7 +662,7 @@ Public Class MDIForm
                 Case "btn16"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn16.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CDbl(dbl_Cost), "#0.00") & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & "/R " & Format(CDbl(dbl_MBCost), "#0.00") & Chr(10) & "Total: R " & Format(CDbl(dbl_Cost + dbl_MBCost), "#0.00") & Chr(10) & strType
+                            frm1.btn16.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & "/R " & Format(dbl_MBCost, "#0.00") & Chr(10) & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & Chr(10) & strType
                         Else
                             frm1.btn16.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & Chr(10) & strType
                         End If
@@ -677,7 +677,7 @@ Public Class MDIForm
                 Case "btn17"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn17.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CDbl(dbl_Cost), "#0.00") & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & "/R " & Format(CDbl(dbl_MBCost), "#0.00") & Chr(10) & "Total: R " & Format(CDbl(dbl_Cost + dbl_MBCost), "#0.00") & Chr(10) & strType
+                            frm1.btn17.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & "/R " & Format(dbl_MBCost, "#0.00") & Chr(10) & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & Chr(10) & strType
                         Else
                             frm1.btn17.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & Chr(10) & strType
                         End If
@@ -692,7 +692,7 @@ Public Class MDIForm
                 Case "btn18"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn18.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CDbl(dbl_Cost), "#0.00") & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & "/R " & Format(CDbl(dbl_MBCost), "#0.00") & Chr(10) & "Total: R " & Format(CDbl(dbl_Cost + dbl_MBCost), "#0.00") & Chr(10) & strType
+                            frm1.btn18.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & "/R " & Format(dbl_MBCost, "#0.00") & Chr(10) & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & Chr(10) & strType
                         Else
                             frm1.btn18.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & Chr(10) & strType
                         End If
@@ -707,7 +707,7 @@ Public Class MDIForm
                 Case "btn19"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn19.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CDbl(dbl_Cost), "#0.00") & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & "/R " & Format(CDbl(dbl_MBCost), "#0.00") & Chr(10) & "Total: R " & Format(CDbl(dbl_Cost + dbl_MBCost), "#0.00") & Chr(10) & strType
+                            frm1.btn19.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & "/R " & Format(dbl_MBCost, "#0.00") & Chr(10) & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & Chr(10) & strType
                         Else
                             frm1.btn19.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & Chr(10) & strType
                         End If
@@ -722,7 +722,7 @@ Public Class MDIForm
                 Case "btn21"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn21.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CDbl(dbl_Cost), "#0.00") & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & "/R " & Format(CDbl(dbl_MBCost), "#0.00") & Chr(10) & "Total: R " & Format(CDbl(dbl_Cost + dbl_MBCost), "#0.00") & Chr(10) & strType
+                            frm1.btn21.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & "/R " & Format(dbl_MBCost, "#0.00") & Chr(10) & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & Chr(10) & strType
                         Else
                             frm1.btn21.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & Chr(10) & strType
                         End If
@@ -737,7 +737,7 @@ Public Class MDIForm
                 Case "btn22"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn22.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CDbl(dbl_Cost), "#0.00") & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & "/R " & Format(CDbl(dbl_MBCost), "#0.00") & Chr(10) & "Total: R " & Format(CDbl(dbl_Cost + dbl_MBCost), "#0.00") & Chr(10) & strType
+                            frm1.btn22.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & "/R " & Format(dbl_MBCost, "#0.00") & Chr(10) & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & Chr(10) & strType
                         Else
                             frm1.btn22.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & Chr(10) & strType
                         End If
@@ -752,7 +752,7 @@ Public Class MDIForm
                 Case "btn23"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn23.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CDbl(dbl_Cost), "#0.00") & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & "/R " & Format(CDbl(dbl_MBCost), "#0.00") & Chr(10) & "Total: R " & Format(CDbl(dbl_Cost + dbl_MBCost), "#0.00") & Chr(10) & strType
+                            frm1.btn23.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & "/R " & Format(dbl_MBCost, "#0.00") & Chr(10) & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & Chr(10) & strType
                         Else
                             frm1.btn23.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & Chr(10) & strType
                         End If
@@ -767,7 +767,7 @@ Public Class MDIForm
                 Case "btn24"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn24.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CDbl(dbl_Cost), "#0.00") & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & "/R " & Format(CDbl(dbl_MBCost), "#0.00") & Chr(10) & "Total: R " & Format(CDbl(dbl_Cost + dbl_MBCost), "#0.00") & Chr(10) & strType
+                            frm1.btn24.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & "/R " & Format(dbl_MBCost, "#0.00") & Chr(10) & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & Chr(10) & strType
                         Else
                             frm1.btn24.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & Chr(10) & strType
                         End If
@@ -782,7 +782,7 @@ Public Class MDIForm
                 Case "btn25"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn25.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CDbl(dbl_Cost), "#0.00") & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & "/R " & Format(CDbl(dbl_MBCost), "#0.00") & Chr(10) & "Total: R " & Format(CDbl(dbl_Cost + dbl_MBCost), "#0.00") & Chr(10) & strType
+                            frm1.btn25.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & "/R " & Format(dbl_MBCost, "#0.00") & Chr(10) & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & Chr(10) & strType
                         Else
                             frm1.btn25.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & Chr(10) & strType
                         End If
@@ -798,7 +798,7 @@ Public Class MDIForm
                 Case "btn26"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn26.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CDbl(dbl_Cost), "#0.00") & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & "/R " & Format(CDbl(dbl_MBCost), "#0.00") & Chr(10) & "Total: R " & Format(CDbl(dbl_Cost + dbl_MBCost), "#0.00") & Chr(10) & strType
+                            frm1.btn26.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & "/R " & Format(dbl_MBCost, "#0.00") & Chr(10) & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & Chr(10) & strType
                         Else
                             frm1.btn26.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & Chr(10) & strType
                         End If
@@ -813,7 +813,7 @@ Public Class MDIForm
                 Case "btn27"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn27.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CDbl(dbl_Cost), "#0.00") & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & "/R " & Format(CDbl(dbl_MBCost), "#0.00") & Chr(10) & "Total: R " & Format(CDbl(dbl_Cost + dbl_MBCost), "#0.00") & Chr(10) & strType
+                            frm1.btn27.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & "/R " & Format(dbl_MBCost, "#0.00") & Chr(10) & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & Chr(10) & strType
                         Else
                             frm1.btn27.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & Chr(10) & strType
                         End If
@@ -828,7 +828,7 @@ Public Class MDIForm
                 Case "btn28"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn28.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CDbl(dbl_Cost), "#0.00") & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & "/R " & Format(CDbl(dbl_MBCost), "#0.00") & Chr(10) & "Total: R " & Format(CDbl(dbl_Cost + dbl_MBCost), "#0.00") & Chr(10) & strType
+                            frm1.btn28.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & "/R " & Format(dbl_MBCost, "#0.00") & Chr(10) & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & Chr(10) & strType
                         Else
                             frm1.btn28.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & Chr(10) & strType
                         End If
@@ -843,7 +843,7 @@ Public Class MDIForm
                 Case "btn29"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn29.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CDbl(dbl_Cost), "#0.00") & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & "/R " & Format(CDbl(dbl_MBCost), "#0.00") & Chr(10) & "Total: R " & Format(CDbl(dbl_Cost + dbl_MBCost), "#0.00") & Chr(10) & strType
+                            frm1.btn29.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & "/R " & Format(dbl_MBCost, "#0.00") & Chr(10) & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & Chr(10) & strType
                         Else
                             frm1.btn29.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & Chr(10) & strType
                         End If
@@ -858,7 +858,7 @@ Public Class MDIForm
                 Case "btn31"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn31.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CDbl(dbl_Cost), "#0.00") & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & "/R " & Format(CDbl(dbl_MBCost), "#0.00") & Chr(10) & "Total: R " & Format(CDbl(dbl_Cost + dbl_MBCost), "#0.00") & Chr(10) & strType
+                            frm1.btn31.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & "/R " & Format(dbl_MBCost, "#0.00") & Chr(10) & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & Chr(10) & strType
                         Else
                             frm1.btn31.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & Chr(10) & strType
                         End If
@@ -873,7 +873,7 @@ Public Class MDIForm
                 Case "btn32"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn32.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CDbl(dbl_Cost), "#0.00") & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & "/R " & Format(CDbl(dbl_MBCost), "#0.00") & Chr(10) & "Total: R " & Format(CDbl(dbl_Cost + dbl_MBCost), "#0.00") & Chr(10) & strType
+                            frm1.btn32.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & "/R " & Format(dbl_MBCost, "#0.00") & Chr(10) & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & Chr(10) & strType
                         Else
                             frm1.btn32.Text = strPCName & Chr(10) & myclsgeneral.hhmmssConverter(intusedTime) & Chr(10) & Format((dblBytes / 1000000), "#0.0") & " MB" & Chr(10) & strType
                         End If
