@@ -1279,8 +1279,6 @@ Public Class MDIForm
                     Return frm1.btn17.BackColor
                 Case "btn18"
                     Return frm1.btn18.BackColor
-                Case "btn16"
-                    Return frm1.btn16.BackColor
                 Case "btn19"
                     Return frm1.btn19.BackColor
                 Case "btn26"
