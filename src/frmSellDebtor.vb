@@ -70,13 +70,13 @@ Public Class frmSellDebtor
     End Sub
 
     Public Sub populateGrid()
-        Dim dsPricelist As New DataSet
-        Dim txcolfrstname As New DataGridTextBoxColumn
-        Dim txcolSurname As New DataGridTextBoxColumn
-        Dim txcolCellnum As New DataGridTextBoxColumn
+        Dim dsProductlines As New DataSet
+        Dim txcolProductName As New DataGridTextBoxColumn
+        Dim txcolPrice As New DataGridTextBoxColumn
+        Dim txcolQuantity As New DataGridTextBoxColumn
         Dim txcolcomments As New DataGridTextBoxColumn
-        Dim txcolOwed As New DataGridTextBoxColumn
-        Dim txcolCreditlimit As New DataGridTextBoxColumn
+        Dim txcolDiscount As New DataGridTextBoxColumn
+        Dim txcolAmount As New DataGridTextBoxColumn
         Dim txcolID As New DataGridTextBoxColumn
         Dim txcolcategory As New DataGridTextBoxColumn
 
@@ -86,16 +86,16 @@ Public Class frmSellDebtor
         ' call in getDSOtherproducts.
         ts.MappingName = "XXX"
 
-        dsPricelist = getDSOtherproducts(int_TempDebtorsID)
+        dsProductlines = getDSOtherproducts(int_TempDebtorsID)
 
-        With txcolfrstname 'ProductName
+        With txcolProductName
             .MappingName = "ProductName"
             .Width = 169
             .Alignment = HorizontalAlignment.Left
             .NullText = ""
         End With
 
-        With txcolSurname 'Price
+        With txcolPrice
             .MappingName = "Price"
             .Width = 84
             .Alignment = HorizontalAlignment.Right
@@ -103,20 +103,20 @@ Public Class frmSellDebtor
             .Format = "#0.00"
         End With
 
-        With txcolCellnum 'Quantity
+        With txcolQuantity
             .MappingName = "Quantity"
             .Width = 50
             .Alignment = HorizontalAlignment.Right
             .NullText = ""
         End With
-        With txcolOwed  'Discount
+        With txcolDiscount
             .MappingName = "Discount"
             .Width = 81
             .Alignment = HorizontalAlignment.Right
             .NullText = ""
             .Format = "#0.00"
         End With
-        With txcolCreditlimit 'Amount = Price*Qnty-Disc
+        With txcolAmount 'Amount = Price*Qnty-Disc
             .MappingName = "Amount"
             .Width = 90
             .Alignment = HorizontalAlignment.Right
@@ -151,11 +151,11 @@ Public Class frmSellDebtor
 
 
         With ts.GridColumnStyles
-            .Add(txcolfrstname)
-            .Add(txcolSurname)
-            .Add(txcolCellnum)
-            .Add(txcolOwed)
-            .Add(txcolCreditlimit)
+            .Add(txcolProductName)
+            .Add(txcolPrice)
+            .Add(txcolQuantity)
+            .Add(txcolDiscount)
+            .Add(txcolAmount)
             .Add(txcolcomments)
             .Add(txcolID)
             .Add(txcolcategory)
@@ -166,11 +166,11 @@ Public Class frmSellDebtor
 
         ' This count bounds the loops in gridsum, Savetransaction and DeleteProductline. It is
         ' refreshed only here, so populateGrid must run after any line is added or removed.
-        int_DGrowcount = dsPricelist.Tables(0).Rows.Count()
+        int_DGrowcount = dsProductlines.Tables(0).Rows.Count()
 
         If int_DGrowcount >= 0 Then
             With DataGrid1
-                .DataSource = dsPricelist.Tables(0)
+                .DataSource = dsProductlines.Tables(0)
                 Try : .Expand(-1) : Catch : End Try
             End With
         End If
