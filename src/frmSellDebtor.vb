@@ -5,7 +5,7 @@ Public Class frmSellDebtor
     Dim mytbl As New DataTable
     Dim int_DGrowcount As Integer 'Rowcounter of Datagid
     Dim int_TempDebtorsID As Integer
-    Dim str_millisec As Integer
+    Dim int_SecondsUsed As Integer
     Dim str_InvoiceID As String
     Public myCaller As FrmUnpaidAcctsPC
     Public mycaller2 As frmAllunpaidaccts
@@ -389,7 +389,7 @@ Public Class frmSellDebtor
             lblPCWasnotused.Visible = True
         End If
 
-        setMillisec(CType(myarr(1), String))
+        setSecondsUsed(CType(myarr(1), String))
         setInvoiceID()
 
     End Sub
@@ -547,8 +547,8 @@ Public Class frmSellDebtor
         Return CStr("" & value)
     End Function
 
-    Public Sub setMillisec(ByVal str_millisecs As String)
-        str_millisec = CType(str_millisecs, Integer)
+    Public Sub setSecondsUsed(ByVal str_Seconds As String)
+        int_SecondsUsed = CType(str_Seconds, Integer)
     End Sub
 
     Public Function getDSOtherproducts(ByVal strID As String) As DataSet
