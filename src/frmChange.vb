@@ -2,11 +2,11 @@ Public Class frmChange
     ''' <summary>
     ''' This alternates between 0.5 and 1. Both are exact doubles, so the equality checks hold.
     ''' </summary>
-    Public int_Counter As Double
+    Public dbl_BlinkState As Double
     Private Sub frmChange_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Label1.Text = "Change (" & g_str_currency & ")"
         'makes label blink
-        int_Counter = 0.5
+        dbl_BlinkState = 0.5
         Timer1.Enabled = True
     End Sub
 
@@ -14,16 +14,16 @@ Public Class frmChange
     ''' With a 1000 ms interval, the colours swap every second.
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        If int_Counter = 0.5 Then
+        If dbl_BlinkState = 0.5 Then
             txtChange.ForeColor = Color.DarkBlue
             txtChange.BackColor = Color.White
-            int_Counter += 0.5
+            dbl_BlinkState += 0.5
             Timer1.Enabled = True
         Else
-            If int_Counter = 1 Then
+            If dbl_BlinkState = 1 Then
                 txtChange.ForeColor = Color.White
                 txtChange.BackColor = Color.DarkBlue
-                int_Counter -= 0.5
+                dbl_BlinkState -= 0.5
                 Timer1.Enabled = True
             End If
         End If
