@@ -609,8 +609,8 @@ Public Class FrmOtherProducts
             MyOleDbCommand.Parameters.AddWithValue("@taxPCNT", Convert.ToString(str_taxPCNT))
             MyOleDbCommand.ExecuteNonQuery()
 
-            Dim str_del As String = "Update tblTempSalesImmidiate set void = 1 where ID = ?"
-            MyOleDbCommand.CommandText = str_del
+            Dim str_void As String = "Update tblTempSalesImmidiate set void = 1 where ID = ?"
+            MyOleDbCommand.CommandText = str_void
             MyOleDbCommand.Connection = MyOleDbConnection1
             MyOleDbCommand.Parameters.Clear()
             ' Column 6 of the current row is the original line's ID. The grid must not be reloaded
