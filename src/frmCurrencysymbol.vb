@@ -36,13 +36,13 @@ Public Class frmCurrencysymbol
             MsgBox("Currency symbol required!", MsgBoxStyle.Critical)
             combCurrency.Focus()
         Else
-            Dim Symbolvalue As Boolean
+            Dim blSymbolSaved As Boolean
             Dim clsObject As New clsMDBConn
-            Symbolvalue = clsObject.EditCurrencySymbol(combCurrency.Text)
+            blSymbolSaved = clsObject.EditCurrencySymbol(combCurrency.Text)
 
             ' The session symbol changes only after the database write succeeds; otherwise the
             ' dialog stays open.
-            If Symbolvalue = True Then
+            If blSymbolSaved = True Then
                 g_str_currency = combCurrency.Text
                 Me.Close()
             End If

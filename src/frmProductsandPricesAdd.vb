@@ -27,11 +27,11 @@ Public Class frmProductsandPricesAdd
         End If
 
         Dim o_mdbconn As New clsMDBConn
-        Dim bb As Boolean
-        bb = o_mdbconn.AddnewProductsandPrices(Trim(txtProductName.Text), Trim(txtCategory.Text), Trim(txtPrice.Text), Trim(txtTax.Text))
+        Dim bAdd As Boolean
+        bAdd = o_mdbconn.AddnewProductsandPrices(Trim(txtProductName.Text), Trim(txtCategory.Text), Trim(txtPrice.Text), Trim(txtTax.Text))
 
         ' The form stays open on a failed save so the entry can be retried.
-        If bb = True Then
+        If bAdd = True Then
             mycaller.populateGrid()
             Me.Close()
         End If
