@@ -389,7 +389,7 @@ Public Class FrmOtherProducts
                     ' placeholders by position, so the AddWithValue order must match the column
                     ' list.
                     MyOleDbCommand.Parameters.Clear()
-                    MyOleDbCommand.Parameters.AddWithValue("@shiftID", Convert.ToString(int_ShiftID))
+                    MyOleDbCommand.Parameters.AddWithValue("@shiftID", int_ShiftID)
                     MyOleDbCommand.Parameters.AddWithValue("@ProductName", Convert.ToString(DataGrid1.Item(i, 0)))
                     MyOleDbCommand.Parameters.AddWithValue("@ProductCatGry", Convert.ToString(DataGrid1.Item(i, 7)))
                     MyOleDbCommand.Parameters.AddWithValue("@qnty", Convert.ToString(DataGrid1.Item(i, 2)))
@@ -397,7 +397,7 @@ Public Class FrmOtherProducts
                     ' Every line of this bill is stored under the invoice ID with a leading minus,
                     ' e.g. "42" becomes "-42".
                     MyOleDbCommand.Parameters.AddWithValue("@InvoiceID", "-" & str_InvoiceID)
-                    MyOleDbCommand.Parameters.AddWithValue("@employee", Convert.ToString(g_str_employee))
+                    MyOleDbCommand.Parameters.AddWithValue("@employee", g_str_employee)
                     MyOleDbCommand.Parameters.AddWithValue("@Discount", Convert.ToString(DataGrid1.Item(i, 3)))
                     MyOleDbCommand.ExecuteNonQuery()
 
@@ -515,14 +515,14 @@ Public Class FrmOtherProducts
             ' The stored name carries one extra trailing space, and a reversing line built from a
             ' grid name gets another.
             MyOleDbCommand.Parameters.AddWithValue("@ProductName", strproductname & " ")
-            MyOleDbCommand.Parameters.AddWithValue("@Price", Convert.ToString(strPrice))
-            MyOleDbCommand.Parameters.AddWithValue("@Quantity", Convert.ToString(strQTY))
-            MyOleDbCommand.Parameters.AddWithValue("@Discount", Convert.ToString(strDisc))
-            MyOleDbCommand.Parameters.AddWithValue("@Comment", Convert.ToString(strComment))
-            MyOleDbCommand.Parameters.AddWithValue("@ShiftID", Convert.ToString(str_ShiftID))
-            MyOleDbCommand.Parameters.AddWithValue("@Employee", Convert.ToString(str_employee))
-            MyOleDbCommand.Parameters.AddWithValue("@category", Convert.ToString(strCategory))
-            MyOleDbCommand.Parameters.AddWithValue("@taxPCNT", Convert.ToString(str_TaxPCNT))
+            MyOleDbCommand.Parameters.AddWithValue("@Price", strPrice)
+            MyOleDbCommand.Parameters.AddWithValue("@Quantity", strQTY)
+            MyOleDbCommand.Parameters.AddWithValue("@Discount", strDisc)
+            MyOleDbCommand.Parameters.AddWithValue("@Comment", strComment)
+            MyOleDbCommand.Parameters.AddWithValue("@ShiftID", str_ShiftID)
+            MyOleDbCommand.Parameters.AddWithValue("@Employee", str_employee)
+            MyOleDbCommand.Parameters.AddWithValue("@category", strCategory)
+            MyOleDbCommand.Parameters.AddWithValue("@taxPCNT", str_TaxPCNT)
             MyOleDbCommand.ExecuteNonQuery()
 
             Return True
@@ -598,15 +598,15 @@ Public Class FrmOtherProducts
             MyOleDbCommand.CommandText = sql
             MyOleDbCommand.Connection = MyOleDbConnection1
             MyOleDbCommand.Parameters.AddWithValue("@ProductName", strproductname & " ")
-            MyOleDbCommand.Parameters.AddWithValue("@Price", Convert.ToString(strPrice))
-            MyOleDbCommand.Parameters.AddWithValue("@Quantity", Convert.ToString(strQTY))
-            MyOleDbCommand.Parameters.AddWithValue("@Discount", Convert.ToString(strDisc))
-            MyOleDbCommand.Parameters.AddWithValue("@Comment", Convert.ToString(strComment))
-            MyOleDbCommand.Parameters.AddWithValue("@ShiftID", Convert.ToString(str_ShiftID))
-            MyOleDbCommand.Parameters.AddWithValue("@Employee", Convert.ToString(str_employee))
-            MyOleDbCommand.Parameters.AddWithValue("@category", Convert.ToString(strCategory))
+            MyOleDbCommand.Parameters.AddWithValue("@Price", strPrice)
+            MyOleDbCommand.Parameters.AddWithValue("@Quantity", strQTY)
+            MyOleDbCommand.Parameters.AddWithValue("@Discount", strDisc)
+            MyOleDbCommand.Parameters.AddWithValue("@Comment", strComment)
+            MyOleDbCommand.Parameters.AddWithValue("@ShiftID", str_ShiftID)
+            MyOleDbCommand.Parameters.AddWithValue("@Employee", str_employee)
+            MyOleDbCommand.Parameters.AddWithValue("@category", strCategory)
             MyOleDbCommand.Parameters.AddWithValue("@void", CStr(int_void))
-            MyOleDbCommand.Parameters.AddWithValue("@taxPCNT", Convert.ToString(str_taxPCNT))
+            MyOleDbCommand.Parameters.AddWithValue("@taxPCNT", str_taxPCNT)
             MyOleDbCommand.ExecuteNonQuery()
 
             Dim str_void As String = "Update tblTempSalesImmidiate set void = 1 where ID = ?"
