@@ -494,7 +494,7 @@ Public Class frmSellDebtor
 
             ' The PC-time row is written only while the charge box is visible, which means time
             ' used was not zero. Its qnty holds the formatted time text, not a count.
-            If CType(txtCharge.Visible, Boolean) = True Then
+            If txtCharge.Visible = True Then
 
                 strsql2 = "Insert into tblSales (shiftID,ProductName,ProductCatGry,qnty,Amount,InvoiceID,employee) VALUES (?,?,?,?,?,?,?)"
                 cmd.CommandText = strsql2
@@ -544,7 +544,7 @@ Public Class frmSellDebtor
     Private Shared Function ToSqlText(ByVal value As Object) As String
         ' Concatenating with "" turns Nothing into an empty string, so every parameter is sent as
         ' text.
-        Return CStr("" & value)
+        Return "" & value
     End Function
 
     Public Sub setSecondsUsed(ByVal str_Seconds As String)
