@@ -124,8 +124,7 @@ Public Class frmAllunpaidaccts
     Private Sub DataGrid1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DataGrid1.KeyDown
 
         Dim F As frmSellDebtor
-        Dim key As System.Windows.Forms.Keys = e.KeyData
-        Select Case key
+        Select Case e.KeyData
             Case Keys.Enter
                 If int_DGrowcount > 0 Then
                     F = New frmSellDebtor
