@@ -5,7 +5,7 @@ Public Class frmSellDebtor
     Dim mytbl As New DataTable
     Dim int_DGrowcount As Integer 'Rowcounter of Datagid
     Dim int_TempDebtorsID As Integer
-    Dim str_millisec As Integer
+    Dim int_SecondsUsed As Integer
     Dim str_InvoiceID As String
     Public myCaller As FrmUnpaidAcctsPC
     Public mycaller2 As frmAllunpaidaccts
@@ -70,13 +70,13 @@ Public Class frmSellDebtor
     End Sub
 
     Public Sub populateGrid()
-        Dim dsPricelist As New DataSet
-        Dim txcolfrstname As New DataGridTextBoxColumn
-        Dim txcolSurname As New DataGridTextBoxColumn
-        Dim txcolCellnum As New DataGridTextBoxColumn
+        Dim dsProductlines As New DataSet
+        Dim txcolProductName As New DataGridTextBoxColumn
+        Dim txcolPrice As New DataGridTextBoxColumn
+        Dim txcolQuantity As New DataGridTextBoxColumn
         Dim txcolcomments As New DataGridTextBoxColumn
-        Dim txcolOwed As New DataGridTextBoxColumn
-        Dim txcolCreditlimit As New DataGridTextBoxColumn
+        Dim txcolDiscount As New DataGridTextBoxColumn
+        Dim txcolAmount As New DataGridTextBoxColumn
         Dim txcolID As New DataGridTextBoxColumn
         Dim txcolcategory As New DataGridTextBoxColumn
 
@@ -86,16 +86,16 @@ Public Class frmSellDebtor
         ' call in getDSOtherproducts.
         ts.MappingName = "XXX"
 
-        dsPricelist = getDSOtherproducts(int_TempDebtorsID)
+        dsProductlines = getDSOtherproducts(int_TempDebtorsID)
 
-        With txcolfrstname 'ProductName
+        With txcolProductName
             .MappingName = "ProductName"
             .Width = 169
             .Alignment = HorizontalAlignment.Left
             .NullText = ""
         End With
 
-        With txcolSurname 'Price
+        With txcolPrice
             .MappingName = "Price"
             .Width = 84
             .Alignment = HorizontalAlignment.Right
@@ -103,20 +103,20 @@ Public Class frmSellDebtor
             .Format = "#0.00"
         End With
 
-        With txcolCellnum 'Quantity
+        With txcolQuantity
             .MappingName = "Quantity"
             .Width = 50
             .Alignment = HorizontalAlignment.Right
             .NullText = ""
         End With
-        With txcolOwed  'Discount
+        With txcolDiscount
             .MappingName = "Discount"
             .Width = 81
             .Alignment = HorizontalAlignment.Right
             .NullText = ""
             .Format = "#0.00"
         End With
-        With txcolCreditlimit 'Amount = Price*Qnty-Disc
+        With txcolAmount 'Amount = Price*Qnty-Disc
             .MappingName = "Amount"
             .Width = 90
             .Alignment = HorizontalAlignment.Right
@@ -151,11 +151,11 @@ Public Class frmSellDebtor
 
 
         With ts.GridColumnStyles
-            .Add(txcolfrstname)
-            .Add(txcolSurname)
-            .Add(txcolCellnum)
-            .Add(txcolOwed)
-            .Add(txcolCreditlimit)
+            .Add(txcolProductName)
+            .Add(txcolPrice)
+            .Add(txcolQuantity)
+            .Add(txcolDiscount)
+            .Add(txcolAmount)
             .Add(txcolcomments)
             .Add(txcolID)
             .Add(txcolcategory)
@@ -166,11 +166,11 @@ Public Class frmSellDebtor
 
         ' This count bounds the loops in gridsum, Savetransaction and DeleteProductline. It is
         ' refreshed only here, so populateGrid must run after any line is added or removed.
-        int_DGrowcount = dsPricelist.Tables(0).Rows.Count()
+        int_DGrowcount = dsProductlines.Tables(0).Rows.Count()
 
         If int_DGrowcount >= 0 Then
             With DataGrid1
-                .DataSource = dsPricelist.Tables(0)
+                .DataSource = dsProductlines.Tables(0)
                 Try : .Expand(-1) : Catch : End Try
             End With
         End If
@@ -389,7 +389,7 @@ Public Class frmSellDebtor
             lblPCWasnotused.Visible = True
         End If
 
-        setMillisec(CType(myarr(1), String))
+        setSecondsUsed(CType(myarr(1), String))
         setInvoiceID()
 
     End Sub
@@ -494,7 +494,7 @@ Public Class frmSellDebtor
 
             ' The PC-time row is written only while the charge box is visible, which means time
             ' used was not zero. Its qnty holds the formatted time text, not a count.
-            If CType(txtCharge.Visible, Boolean) = True Then
+            If txtCharge.Visible = True Then
 
                 strsql2 = "Insert into tblSales (shiftID,ProductName,ProductCatGry,qnty,Amount,InvoiceID,employee) VALUES (?,?,?,?,?,?,?)"
                 cmd.CommandText = strsql2
@@ -544,11 +544,11 @@ Public Class frmSellDebtor
     Private Shared Function ToSqlText(ByVal value As Object) As String
         ' Concatenating with "" turns Nothing into an empty string, so every parameter is sent as
         ' text.
-        Return CStr("" & value)
+        Return "" & value
     End Function
 
-    Public Sub setMillisec(ByVal str_millisecs As String)
-        str_millisec = CType(str_millisecs, Integer)
+    Public Sub setSecondsUsed(ByVal str_Seconds As String)
+        int_SecondsUsed = CType(str_Seconds, Integer)
     End Sub
 
     Public Function getDSOtherproducts(ByVal strID As String) As DataSet
