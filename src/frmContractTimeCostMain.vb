@@ -11,8 +11,8 @@ Public Class frmContractTimeCostMain
 
         Dim cId As New DataGridTextBoxColumn
         Dim cName As New DataGridTextBoxColumn
-        Dim cSSP As New DataGridTextBoxColumn
-        Dim cID0 As New DataGridTextBoxColumn
+        Dim cTimeHMS As New DataGridTextBoxColumn
+        Dim cCost As New DataGridTextBoxColumn
         Dim ctime As New DataGridTextBoxColumn
         Dim bytes As New DataGridTextBoxColumn
 
@@ -31,7 +31,7 @@ Public Class frmContractTimeCostMain
             .NullText = ""
         End With
 
-        With cSSP
+        With cTimeHMS
             .MappingName = "diff"
             .HeaderText = "Time (H:M:S)"
             .Width = 90
@@ -39,7 +39,7 @@ Public Class frmContractTimeCostMain
             .NullText = ""
         End With
 
-        With cID0
+        With cCost
             .MappingName = "Cost"
             .HeaderText = "Cost (" & g_str_currency & ")"
             .Width = 90
@@ -75,8 +75,8 @@ Public Class frmContractTimeCostMain
         ' Add order sets the column indexes; moving the ID away from index 3 breaks delete.
         With oDS_Style.GridColumnStyles
             .Add(cName)
-            .Add(cSSP)
-            .Add(cID0)
+            .Add(cTimeHMS)
+            .Add(cCost)
             .Add(cId)
             .Add(bytes)
             .Add(ctime)

@@ -36,12 +36,12 @@ Public Class frmContractBalances
     Sub Generate()
 
         CrystalReportViewer1.Visible = True
-        Dim stremp As String
+        Dim strConn As String
         ' The report reads database.mdb from the startup folder, not through the designer's
         ' connection.
-        stremp = "Provider=Microsoft.Jet.OLEDB.4.0; Password=""""; User ID=Admin;Data Source=" & Application.StartupPath & "\database.mdb;Mode=Share Deny None;Extended Properties="""";Jet OLEDB:System database="""";Jet OLEDB:Registry Path="""";Jet OLEDB:Database Password=""YOUR_DB_PASSWORD"";"
+        strConn = "Provider=Microsoft.Jet.OLEDB.4.0; Password=""""; User ID=Admin;Data Source=" & Application.StartupPath & "\database.mdb;Mode=Share Deny None;Extended Properties="""";Jet OLEDB:System database="""";Jet OLEDB:Registry Path="""";Jet OLEDB:Database Password=""YOUR_DB_PASSWORD"";"
 
-        Dim goconnection As New OleDb.OleDbConnection(stremp)
+        Dim goconnection As New OleDb.OleDbConnection(strConn)
         goconnection.Open()
 
         ' Hours, minutes and seconds come from Seconds+AddSeconds, cut with Fix and padded to two

@@ -21,7 +21,7 @@ Public Class frmContracts
         Dim myrows As Integer
         Dim myminutes, myhours, myseconds As Long
 
-        Dim myID As Long
+        Dim mybalanceseconds As Long
         DataGridView1.ReadOnly = True
         myDS = myContracts.getDSContractNames
 
@@ -82,10 +82,10 @@ Public Class frmContracts
             ' gives 1 hour (Fix of 1.03), 2 minutes (Fix of 125/60) and 5 seconds, shown as
             ' "01:02:05". Fix truncates toward zero, so a negative balance gives negative parts.
             ' Hours above 99 show all their digits. A null balance fails the conversion to Long.
-            myID = myDS.Tables("XXX").Rows(counter)(4)
-            myhours = Fix(myID / 3600)
-            myminutes = Fix((myID - (myhours * 3600)) / 60)
-            myseconds = (myID - (myhours * 3600) - (myminutes * 60))
+            mybalanceseconds = myDS.Tables("XXX").Rows(counter)(4)
+            myhours = Fix(mybalanceseconds / 3600)
+            myminutes = Fix((mybalanceseconds - (myhours * 3600)) / 60)
+            myseconds = (mybalanceseconds - (myhours * 3600) - (myminutes * 60))
             DataGridView1.Rows(counter).Cells(4).Value = Microsoft.VisualBasic.Format(myhours, "00") & ":" & Microsoft.VisualBasic.Format(myminutes, "00") & ":" & Microsoft.VisualBasic.Format(myseconds, "00")
             DataGridView1.Rows(counter).Cells(5).Value = myDS.Tables("XXX").Rows(counter)(9)
             DataGridView1.Rows(counter).Cells(6).Value = myDS.Tables("XXX").Rows(counter)(10)

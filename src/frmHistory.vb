@@ -26,13 +26,13 @@ Public Class frmHistory
         Dim mDs As New DataSet
 
         Dim Tbl As DataGridTableStyle
-        Dim TBCtxPurchased, tbcTime, TBCtxMBPurchased, TBCtxMbBalance, TBCtxMSBalance, TBCtxDate, TBCtxStaffName As DataGridTextBoxColumn
+        Dim TBCtxPurchased, tbcTime, TBCtxMBPurchased, TBCtxMbBalance, TBCtxCost, TBCtxDate, TBCtxStaffName As DataGridTextBoxColumn
 
         TBCtxPurchased = New DataGridTextBoxColumn
         tbcTime = New DataGridTextBoxColumn
         TBCtxMBPurchased = New DataGridTextBoxColumn
         TBCtxMbBalance = New DataGridTextBoxColumn
-        TBCtxMSBalance = New DataGridTextBoxColumn
+        TBCtxCost = New DataGridTextBoxColumn
         TBCtxDate = New DataGridTextBoxColumn
         TBCtxStaffName = New DataGridTextBoxColumn
 
@@ -80,7 +80,7 @@ Public Class frmHistory
         End With
 
         'Setting up the Cost column
-        With TBCtxMSBalance
+        With TBCtxCost
             ' Mapping names must match the query's column names exactly, including parentheses and
             ' spacing. The header shows the configured currency instead.
             .MappingName = "Cost(Rands)"
@@ -129,7 +129,7 @@ Public Class frmHistory
             .Add(TBCtxDate)
             .Add(TBCtxPurchased)
             .Add(TBCtxMBPurchased)
-            .Add(TBCtxMSBalance)
+            .Add(TBCtxCost)
             .Add(tbcTime)
             .Add(TBCtxMbBalance)
             .Add(TBCtxStaffName)

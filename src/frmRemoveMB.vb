@@ -15,7 +15,7 @@ Public Class frmRemoveMB
             Dim myMDBConn As New clsMDBConn
             Dim mybalanceb As Double
             Dim mycontractsbandwidth As Double
-            Dim myflag As Boolean, mydeltaseconds As Integer
+            Dim myflag As Boolean, mysecondsbalance As Integer
             Dim myid As String
 
             ' Negated so a positive entry removes bandwidth and a negative one adds it: 200
@@ -23,11 +23,11 @@ Public Class frmRemoveMB
             mycontractsbandwidth = -CDbl(Me.txtBtoremove.Text)
             myid = myCaller.DataGridView1.CurrentRow.Cells(6).Value
 
-            mydeltaseconds = myMDBConn.getSecondsBalanceContract(CInt(myid))
+            mysecondsbalance = myMDBConn.getSecondsBalanceContract(CInt(myid))
             ' The stored balance is in bytes, so it is divided by 1,000,000 to get MB. For
             ' example, 1,500,000,000 bytes less 200 MB gives 1300.
             mybalanceb = (mycontractsbandwidth + (myMDBConn.getMBBalanceContract(CInt(myid)) / (1000 * 1000)))
-            myflag = myMDBConn.RemoveMB(CInt(myid), "Adjusting bandwidth", 0, 0, mydeltaseconds, g_str_employee, Me.txtusername.Text, mycontractsbandwidth, CDbl(mybalanceb))
+            myflag = myMDBConn.RemoveMB(CInt(myid), "Adjusting bandwidth", 0, 0, mysecondsbalance, g_str_employee, Me.txtusername.Text, mycontractsbandwidth, CDbl(mybalanceb))
 
             If myflag = True Then
                 myCaller.PopulateGridView()

@@ -3,7 +3,7 @@ Public Class frmShiftHistory
 
     Sub ShiftHistory()
         Dim objModel As New clsMDBConn
-        Dim dssales As New DataSet
+        Dim dsShifts As New DataSet
         Dim Col1, Col2, Col3, Col4, Col5, Col6 As New DataGridTextBoxColumn
         Dim ts1 As New DataGridTableStyle
 
@@ -11,7 +11,7 @@ Public Class frmShiftHistory
         ' The style takes effect only when this mapping name equals the bound table's name.
         ts1.MappingName = "XXX"
 
-        dssales = objModel.getDSSHIFTS
+        dsShifts = objModel.getDSSHIFTS
 
         Me.Text = "Shift History"
 
@@ -82,10 +82,10 @@ Public Class frmShiftHistory
         DataGrid1.TableStyles.Add(ts1)
 
         ' With no rows the grid stays unbound and empty; Tables(0) must exist.
-        If dssales.Tables(0).Rows.Count > 0 Then
+        If dsShifts.Tables(0).Rows.Count > 0 Then
             With DataGrid1
 
-                .DataSource = dssales.Tables(0)
+                .DataSource = dsShifts.Tables(0)
                 ' Minus one expands every row.
                 Try : .Expand(-1) : Catch : End Try
             End With
