@@ -26,7 +26,7 @@ Public Class frmEditContractName
 
 
         Dim iStudentConnObj As New clsMDBConn
-        Dim intInsertRes As Boolean
+        Dim bl_editedok As Boolean
 
         If CheckIfboxesFilled() = True Then
 
@@ -36,19 +36,19 @@ Public Class frmEditContractName
             ' passed alongside the edited one.
             If (chkActive.Checked = True) Then
                 If chkControlBandwidth.Checked = True Then
-                    intInsertRes = iStudentConnObj.EditContracts(Me.txtFirstName.Text, Me.txtLastName.Text, _
+                    bl_editedok = iStudentConnObj.EditContracts(Me.txtFirstName.Text, Me.txtLastName.Text, _
                                       Trim(txtUsername.Text), "0", "1", myCaller.DataGridView1.CurrentRow.Cells(6).Value, g_str_employee, Me.txtPswd.Text, "1", myCaller.DataGridView1.CurrentRow.Cells(0).Value, txtemail.Text, txtphoneno.Text, txtaddress.Text)
                 Else
-                    intInsertRes = iStudentConnObj.EditContracts(Me.txtFirstName.Text, Me.txtLastName.Text, _
+                    bl_editedok = iStudentConnObj.EditContracts(Me.txtFirstName.Text, Me.txtLastName.Text, _
                                       Trim(txtUsername.Text), "0", "1", myCaller.DataGridView1.CurrentRow.Cells(6).Value, g_str_employee, Me.txtPswd.Text, "0", myCaller.DataGridView1.CurrentRow.Cells(0).Value, txtemail.Text, txtphoneno.Text, txtaddress.Text)
                 End If
 
             Else
                 If chkControlBandwidth.Checked = True Then
-                    intInsertRes = iStudentConnObj.EditContracts(Me.txtFirstName.Text, Me.txtLastName.Text, _
+                    bl_editedok = iStudentConnObj.EditContracts(Me.txtFirstName.Text, Me.txtLastName.Text, _
                                      Trim(txtUsername.Text), "0", "0", myCaller.DataGridView1.CurrentRow.Cells(6).Value, g_str_employee, Me.txtPswd.Text, "1", myCaller.DataGridView1.CurrentRow.Cells(0).Value, txtemail.Text, txtphoneno.Text, txtaddress.Text)
                 Else
-                    intInsertRes = iStudentConnObj.EditContracts(Me.txtFirstName.Text, Me.txtLastName.Text, _
+                    bl_editedok = iStudentConnObj.EditContracts(Me.txtFirstName.Text, Me.txtLastName.Text, _
                                       Trim(txtUsername.Text),
                                       "0", "0",
                                       myCaller.DataGridView1.CurrentRow.Cells(6).Value,
@@ -59,7 +59,7 @@ Public Class frmEditContractName
 
             ' On a failed save the dialog stays open with the entered values; no message is shown
             ' here.
-            If intInsertRes = True Then
+            If bl_editedok = True Then
 
                 ' The new username is recorded before the grid reloads so the reselect step can
                 ' find the edited account afterwards.

@@ -32,16 +32,16 @@ Public Class frmEditContractTimeCost
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         Dim idbConn As clsMDBConn
-        Dim bAddnew As Boolean
+        Dim bEdited As Boolean
 
         idbConn = New clsMDBConn
 
         If CheckIfboxesFilled() Then
             ' Column 3 identifies the row being edited. Bandwidth is stored as MB × 1,000,000,
             ' e.g. 50 becomes 50000000. An empty MB box gives 0.
-            bAddnew = idbConn.EditContractTimeandCost(txtMinutes.Text, txtCost.Text, txtProductName.Text, CStr(myCaller.DataGrid1.Item(myCaller.DataGrid1.CurrentCell.RowNumber, 3)), CStr(Val(txtMB.Text) * 1000000))
+            bEdited = idbConn.EditContractTimeandCost(txtMinutes.Text, txtCost.Text, txtProductName.Text, CStr(myCaller.DataGrid1.Item(myCaller.DataGrid1.CurrentCell.RowNumber, 3)), CStr(Val(txtMB.Text) * 1000000))
             ' If the save fails, the dialog stays open with the entries kept.
-            If bAddnew = True Then
+            If bEdited = True Then
                 myCaller.populateGrid()
                 Me.Close()
             End If

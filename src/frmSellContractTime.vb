@@ -23,7 +23,7 @@ Public Class frmSellContractTime
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
-        Dim int_retrieve As Boolean
+        Dim bl_sold As Boolean
 
         ' An empty Text means no selection. SelectedIndex would then be -1, and Sell would throw
         ' on Rows(-1).
@@ -32,9 +32,9 @@ Public Class frmSellContractTime
             Exit Sub
         End If
 
-        int_retrieve = Sell()
+        bl_sold = Sell()
 
-        If int_retrieve = True Then
+        If bl_sold = True Then
             myCaller.PopulateGridView()
             myCaller.Selectrow()
             Me.Close()
@@ -97,7 +97,7 @@ Public Class frmSellContractTime
     ''' Returns True only when SellContract reports success. On False the dialog stays open.
     ''' </summary>
     Public Function Sell() As Boolean
-        Dim int_retrieve As Boolean
+        Dim bl_sold As Boolean
         Dim obj_MDBConn As New clsMDBConn
         '** Bandwidth **************
         Dim dbl_MB As Double
@@ -115,13 +115,13 @@ Public Class frmSellContractTime
                 ' MB before the product's MB is added. For example, a balance of 250000000 becomes
                 ' 250, plus a 100 MB product gives 350.
                 dbl_MB = CDbl(mytbl.Rows(Me.CombProductName.SelectedIndex).Item(5)) + obj_MDBConn.getMBBalanceContract(CInt(str_ContractID)) / 1000000
-                int_retrieve = obj_MDBConn.SellContract(CInt(str_ContractID), Me.CombProductName.Text, CStr(mytbl.Rows(Me.CombProductName.SelectedIndex).Item(3)), CDbl(mytbl.Rows(Me.CombProductName.SelectedIndex).Item(1)), CInt(mytbl.Rows(Me.CombProductName.SelectedIndex).Item(4)), int_Seconds, g_str_employee, obj_MDBConn.getContractUsernameknowingID(str_ContractID), CDbl((mytbl.Rows(Me.CombProductName.SelectedIndex).Item(5))), dbl_MB, Me.g_limitbandwidth)
+                bl_sold = obj_MDBConn.SellContract(CInt(str_ContractID), Me.CombProductName.Text, CStr(mytbl.Rows(Me.CombProductName.SelectedIndex).Item(3)), CDbl(mytbl.Rows(Me.CombProductName.SelectedIndex).Item(1)), CInt(mytbl.Rows(Me.CombProductName.SelectedIndex).Item(4)), int_Seconds, g_str_employee, obj_MDBConn.getContractUsernameknowingID(str_ContractID), CDbl((mytbl.Rows(Me.CombProductName.SelectedIndex).Item(5))), dbl_MB, Me.g_limitbandwidth)
             Else
                 int_Seconds = CInt(mytbl.Rows(Me.CombProductName.SelectedIndex).Item(4)) + obj_MDBConn.getSecondsBalanceContract(CInt(str_ContractID))
                 ' Without a bandwidth limit the MB balance is passed through unchanged and the
                 ' product MB argument is 0.
                 dbl_MB = obj_MDBConn.getMBBalanceContract(CInt(str_ContractID)) / 1000000
-                int_retrieve = obj_MDBConn.SellContract(CInt(str_ContractID), Me.CombProductName.Text, CStr(mytbl.Rows(Me.CombProductName.SelectedIndex).Item(3)), CDbl(mytbl.Rows(Me.CombProductName.SelectedIndex).Item(1)), CInt(mytbl.Rows(Me.CombProductName.SelectedIndex).Item(4)), int_Seconds, g_str_employee, obj_MDBConn.getContractUsernameknowingID(str_ContractID), 0, dbl_MB, Me.g_limitbandwidth)
+                bl_sold = obj_MDBConn.SellContract(CInt(str_ContractID), Me.CombProductName.Text, CStr(mytbl.Rows(Me.CombProductName.SelectedIndex).Item(3)), CDbl(mytbl.Rows(Me.CombProductName.SelectedIndex).Item(1)), CInt(mytbl.Rows(Me.CombProductName.SelectedIndex).Item(4)), int_Seconds, g_str_employee, obj_MDBConn.getContractUsernameknowingID(str_ContractID), 0, dbl_MB, Me.g_limitbandwidth)
             End If
         Else
             If Me.g_limitbandwidth = True Then
@@ -131,14 +131,14 @@ Public Class frmSellContractTime
                 dbl_MB = -CDbl(mytbl.Rows(Me.CombProductName.SelectedIndex).Item(5)) + obj_MDBConn.getMBBalanceContract(CInt(str_ContractID)) / 1000000
                 ' Cost, seconds and MB are passed negated, so the void is recorded as a negative
                 ' sale.
-                int_retrieve = obj_MDBConn.SellContract(CInt(str_ContractID), Me.CombProductName.Text, CStr(mytbl.Rows(Me.CombProductName.SelectedIndex).Item(3)), CDbl(-mytbl.Rows(Me.CombProductName.SelectedIndex).Item(1)), CInt(-mytbl.Rows(Me.CombProductName.SelectedIndex).Item(4)), int_Seconds, g_str_employee, obj_MDBConn.getContractUsernameknowingID(str_ContractID), CDbl(-mytbl.Rows(Me.CombProductName.SelectedIndex).Item(5)), dbl_MB, Me.g_limitbandwidth)
+                bl_sold = obj_MDBConn.SellContract(CInt(str_ContractID), Me.CombProductName.Text, CStr(mytbl.Rows(Me.CombProductName.SelectedIndex).Item(3)), CDbl(-mytbl.Rows(Me.CombProductName.SelectedIndex).Item(1)), CInt(-mytbl.Rows(Me.CombProductName.SelectedIndex).Item(4)), int_Seconds, g_str_employee, obj_MDBConn.getContractUsernameknowingID(str_ContractID), CDbl(-mytbl.Rows(Me.CombProductName.SelectedIndex).Item(5)), dbl_MB, Me.g_limitbandwidth)
             Else
                 int_Seconds = -CInt(mytbl.Rows(Me.CombProductName.SelectedIndex).Item(4)) + obj_MDBConn.getSecondsBalanceContract(CInt(str_ContractID))
                 dbl_MB = obj_MDBConn.getMBBalanceContract(CInt(str_ContractID)) / 1000000
-                int_retrieve = obj_MDBConn.SellContract(CInt(str_ContractID), Me.CombProductName.Text, CStr(mytbl.Rows(Me.CombProductName.SelectedIndex).Item(3)), CDbl(-mytbl.Rows(Me.CombProductName.SelectedIndex).Item(1)), CInt(-mytbl.Rows(Me.CombProductName.SelectedIndex).Item(4)), int_Seconds, g_str_employee, obj_MDBConn.getContractUsernameknowingID(str_ContractID), 0, dbl_MB, Me.g_limitbandwidth)
+                bl_sold = obj_MDBConn.SellContract(CInt(str_ContractID), Me.CombProductName.Text, CStr(mytbl.Rows(Me.CombProductName.SelectedIndex).Item(3)), CDbl(-mytbl.Rows(Me.CombProductName.SelectedIndex).Item(1)), CInt(-mytbl.Rows(Me.CombProductName.SelectedIndex).Item(4)), int_Seconds, g_str_employee, obj_MDBConn.getContractUsernameknowingID(str_ContractID), 0, dbl_MB, Me.g_limitbandwidth)
             End If
         End If
-        If int_retrieve = True Then
+        If bl_sold = True Then
             MsgBox("Sold!" & vbLf & "Customer can proceed to log on to any PC on your EvlaTra network until his/her contract time runs out.", MsgBoxStyle.Exclamation)
             Sell = True
         Else
@@ -152,9 +152,9 @@ Public Class frmSellContractTime
         fillcombo()
     End Sub
     '** Bandwidth **************
-    Public Sub Limitbandwidth(ByVal int_value As Boolean)
+    Public Sub Limitbandwidth(ByVal bl_value As Boolean)
         ' Call this before the form loads, because fillcombo reads the flag during Load.
-        Me.g_limitbandwidth = int_value
+        Me.g_limitbandwidth = bl_value
     End Sub
     '*************************
 End Class
