@@ -71,7 +71,7 @@ Public Class frmContractTimeandCost
         Dim bb As Boolean
         ' Minutes are stored as seconds and MB as bytes at 1000 x 1000 per MB, e.g. 90 gives 5400
         ' and 2 MB gives 2000000.
-        bb = o_mdbconn.AddnewContracttimeandcost(txtProductName.Text, CStr(CDbl(txtMinutes.Text)) * 60, "1", txtCost.Text, "Contract", g_str_employee, int_ShiftID, CStr(CDbl(txtMB.Text)) * (1000 * _
+        bb = o_mdbconn.AddnewContracttimeandcost(txtProductName.Text, CDbl(txtMinutes.Text) * 60, "1", txtCost.Text, "Contract", g_str_employee, int_ShiftID, CDbl(txtMB.Text) * (1000 * _
         1000))
 
         ' The form stays open on a failed save so the entry can be retried.

@@ -27,7 +27,7 @@ Public Class frmRemoveMB
             ' The stored balance is in bytes, so it is divided by 1,000,000 to get MB. For
             ' example, 1,500,000,000 bytes less 200 MB gives 1300.
             mybalanceb = (mycontractsbandwidth + (myMDBConn.getMBBalanceContract(CInt(myid)) / (1000 * 1000)))
-            myflag = myMDBConn.RemoveMB(CInt(myid), "Adjusting bandwidth", 0, 0, mysecondsbalance, g_str_employee, Me.txtusername.Text, mycontractsbandwidth, CDbl(mybalanceb))
+            myflag = myMDBConn.RemoveMB(CInt(myid), "Adjusting bandwidth", 0, 0, mysecondsbalance, g_str_employee, Me.txtusername.Text, mycontractsbandwidth, mybalanceb)
 
             If myflag = True Then
                 myCaller.PopulateGridView()
