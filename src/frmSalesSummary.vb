@@ -109,7 +109,7 @@ Public Class frmSalesSummary
 
         If Not IsNumeric(Me.txtStartShiftNo.Text) Then
 
-            MsgBox("Start shift no. must be numeric!", 16)
+            MsgBox("Start shift no. must be numeric!", MsgBoxStyle.Critical)
 
             Me.txtStartShiftNo.Focus()
             Exit Sub
@@ -117,7 +117,7 @@ Public Class frmSalesSummary
 
         If Not IsNumeric(Me.txtEndShiftno.Text) Then
 
-            MsgBox("End shift no. must be numeric!", 16)
+            MsgBox("End shift no. must be numeric!", MsgBoxStyle.Critical)
 
             Me.txtEndShiftno.Focus()
             Exit Sub
@@ -126,7 +126,7 @@ Public Class frmSalesSummary
         ' Both values passed IsNumeric above. CDbl reads them as generate binds them.
         If CDbl(Me.txtStartShiftNo.Text) > CDbl(Me.txtEndShiftno.Text) Then
 
-            MsgBox("End shift number cannot be less than start shift number!", 16)
+            MsgBox("End shift number cannot be less than start shift number!", MsgBoxStyle.Critical)
 
             Me.txtEndShiftno.Focus()
             Exit Sub
