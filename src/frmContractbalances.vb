@@ -3,7 +3,7 @@ Imports CrystalDecisions.Shared
 Public Class frmContractBalances
 
 
-    Private Sub frmTimeUtilizeByDate_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmContractBalances_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ShiftHistory()
         ' The viewer sits at the grid's position, so it stays hidden until a report is built.
         CrystalReportViewer1.Visible = False

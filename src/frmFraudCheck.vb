@@ -108,7 +108,7 @@ Public Class frmFraudCheck
         End If
     End Sub
 
-    Private Sub frmSalesSummary_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmFraudCheck_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'generate the shift history
         Call ShiftHistory()
 
