@@ -3,7 +3,7 @@ Imports CrystalDecisions.Shared
 Public Class frmContractBalances
 
 
-    Private Sub frmTimeUtilizeByDate_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmContractBalances_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ShiftHistory()
         ' The viewer sits at the grid's position, so it stays hidden until a report is built.
         CrystalReportViewer1.Visible = False
@@ -36,12 +36,12 @@ Public Class frmContractBalances
     Sub Generate()
 
         CrystalReportViewer1.Visible = True
-        Dim stremp As String
+        Dim strConn As String
         ' The report reads database.mdb from the startup folder, not through the designer's
         ' connection.
-        stremp = "Provider=Microsoft.Jet.OLEDB.4.0; Password=""""; User ID=Admin;Data Source=" & Application.StartupPath & "\database.mdb;Mode=Share Deny None;Extended Properties="""";Jet OLEDB:System database="""";Jet OLEDB:Registry Path="""";Jet OLEDB:Database Password=""YOUR_DB_PASSWORD"";"
+        strConn = "Provider=Microsoft.Jet.OLEDB.4.0; Password=""""; User ID=Admin;Data Source=" & Application.StartupPath & "\database.mdb;Mode=Share Deny None;Extended Properties="""";Jet OLEDB:System database="""";Jet OLEDB:Registry Path="""";Jet OLEDB:Database Password=""YOUR_DB_PASSWORD"";"
 
-        Dim goconnection As New OleDb.OleDbConnection(stremp)
+        Dim goconnection As New OleDb.OleDbConnection(strConn)
         goconnection.Open()
 
         ' Hours, minutes and seconds come from Seconds+AddSeconds, cut with Fix and padded to two
